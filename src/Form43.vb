@@ -1,0 +1,1733 @@
+''' <summary>
+''' Level 43 is a dot-connecting level. Boxes 1 to 21 must be touched in order in one drag. Boxes 18
+''' to 21 bounce around the screen until they are captured. A wrong order or a lifted stylus costs a
+''' life, shown by the crayons. Finishing draws a curtain and opens Form44.
+''' </summary>
+Public Class Form43
+
+    ''' <summary>
+    ''' loosingLife is 1 while a wrong move may still take a life, and 0 once this attempt has
+    ''' already cost one.
+    ''' </summary>
+    Dim loosingLife As Integer = 1
+
+    'variables for current time
+    Dim seconds1 As Integer = 0
+    Dim milliseconds1 As Integer = 0
+    Dim minutes1 As Integer = 0
+    Dim gameover As Integer = 0
+    Dim pencolor1 As New Pen(Color.Azure)
+    Dim pencolor2 As New Pen(Color.Aquamarine)
+    Dim pencolor3 As New Pen(Color.BlueViolet)
+    Dim pencolor4 As New Pen(Color.Plum)
+    Dim pencolor5 As New Pen(Color.DarkCyan)
+    Dim pencolor6 As New Pen(Color.OrangeRed)
+    Dim thiscolor As Pen
+    Dim thiscolor2 As Pen
+    Dim counter As Integer = 0
+    Dim gfxobj1 As Graphics
+    Dim gfxobj2 As Graphics
+    Dim gfxobj3 As Graphics
+    Dim gfxobj4 As Graphics
+    Dim gfxobj5 As Graphics
+    Dim gfxobj6 As Graphics
+    Dim backgroundImage As Image
+    Dim gfxobj7 As Graphics
+    Dim fireowrks_gfx1 As Graphics
+    Dim fireowrks_gfx2 As Graphics
+    Dim fireowrks_gfx3 As Graphics
+    Dim fireowrks_gfx4 As Graphics
+    Dim fireowrks_gfx5 As Graphics
+    Dim close_gfx As Graphics
+    Dim fireworks_xfactor As Integer = 5
+    Dim fireworks_yfactor As Integer = 5
+    Dim fireworks_xfactor2 As Integer = 5
+    Dim fireworks_yfactor2 As Integer = 5
+    Dim fireworks_xfactor3 As Integer = 5
+    Dim fireworks_yfactor3 As Integer = 5
+    Dim fireworks_xfactor4 As Integer = 5
+    Dim fireworks_yfactor4 As Integer = 5
+    Dim fireworks_xfactor5 As Integer = 5
+    Dim fireworks_yfactor5 As Integer = 5
+    Dim fwcounter As Integer = 0
+    Dim fwcounter2 As Integer = 0
+    Dim fwcounter3 As Integer = 0
+    Dim fwcounter4 As Integer = 0
+    Dim fwcounter5 As Integer = 0
+    Dim xloc As Integer
+    Dim yloc As Integer
+    Dim totaldots As Integer = 15
+    Dim capturedDots As Integer = 0
+    ''' <summary>
+    ''' The dotNstatus flags are 1 once box N is captured in order. The hit tests check them
+    ''' together with capturedDots, and WrongOrder resets them all to 0.
+    ''' </summary>
+    Dim dot1status As Integer = 0
+    Dim dot2status As Integer = 0
+    Dim dot3status As Integer = 0
+    Dim dot4status As Integer = 0
+    Dim dot5status As Integer = 0
+    Dim dot6status As Integer = 0
+    Dim dot7status As Integer = 0
+    Dim dot8status As Integer = 0
+    Dim dot9status As Integer = 0
+    Dim dot10status As Integer = 0
+    Dim dot11status As Integer = 0
+    Dim dot12status As Integer = 0
+    Dim dot13status As Integer = 0
+    Dim dot14status As Integer = 0
+    Dim dot15status As Integer = 0
+    Dim dot16status As Integer = 0
+    Dim dot17status As Integer = 0
+    Dim dot18status As Integer = 0
+    Dim dot19status As Integer = 0
+    Dim dot20status As Integer = 0
+    Dim dot21status As Integer = 0
+    Dim seconds As Integer = 0
+    Dim milliseconds As Integer = 0
+    Dim levelDone As Integer = 0
+    Dim box1_randomX As Integer
+    Dim box1_randomY As Integer
+    Dim box2_randomX As Integer
+    Dim box2_randomY As Integer
+    Dim box3_randomX As Integer
+    Dim box3_randomY As Integer
+    Dim box4_randomX As Integer
+    Dim box4_randomY As Integer
+    Dim box5_randomX As Integer
+    Dim box5_randomY As Integer
+    Dim box6_randomX As Integer
+    Dim box6_randomY As Integer
+    Dim box7_randomX As Integer
+    Dim box7_randomY As Integer
+    Dim box8_randomX As Integer
+    Dim box8_randomY As Integer
+    Dim box9_randomX As Integer
+    Dim box9_randomY As Integer
+    Dim box10_randomX As Integer
+    Dim box10_randomY As Integer
+    Dim box11_randomX As Integer
+    Dim box11_randomY As Integer
+    Dim box12_randomX As Integer
+    Dim box12_randomY As Integer
+    Dim box13_randomX As Integer
+    Dim box13_randomY As Integer
+    Dim box14_randomX As Integer
+    Dim box14_randomY As Integer
+    Dim box15_randomX As Integer
+    Dim box15_randomY As Integer
+    Dim box16_randomX As Integer
+    Dim box16_randomY As Integer
+    Dim box17_randomX As Integer
+    Dim box17_randomY As Integer
+    Dim box18_randomX As Integer
+    Dim box18_randomY As Integer
+    Dim box19_randomX As Integer
+    Dim box19_randomY As Integer
+    Dim box20_randomX As Integer
+    Dim box20_randomY As Integer
+    Dim box21_randomX As Integer
+    Dim box21_randomY As Integer
+    Dim curtainX As Integer
+    Dim curtainY As Integer
+    Dim curtainCounter As Integer = 0
+    Dim showArrow As Integer = 0
+    Dim mouseon As Integer = 1
+    ''' <summary>
+    ''' The sound and image files are found through this folder, so they must be deployed next to
+    ''' the executable.
+    ''' </summary>
+    Dim strAppDir As String = System.IO.Path.GetDirectoryName( _
+      System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
+
+    Public Sub New()
+        ' The background is loaded before InitializeComponent because OnPaint needs it as soon as
+        ' the form first paints. The file is read from the folder that holds the executable
+        ' module.
+        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        InitializeComponent()
+    End Sub
+
+    ' Specialized override of the OnPaint method.
+    Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+        ' The stretched background is the only thing drawn on repaint. Boxes and labels are child
+        ' controls that paint themselves. Trails and effects drawn through CreateGraphics do not
+        ' come back after a repaint.
+        e.Graphics.DrawImage(backgroundImage, _
+           Me.ClientRectangle, _
+           New System.Drawing.Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), _
+           System.Drawing.GraphicsUnit.Pixel)
+    End Sub
+
+    Private Sub Form17_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' The crayons are synced to the remaining lives before the timers start, so the count
+        ' carried over from earlier levels shows at once.
+        updateLives()
+
+
+        ' The two sound icons are shown only when sound is on at load.
+        If CTD_Options.soundState = 1 Then
+            Dim mysound As New Sound(strAppDir & "\hard_acid_bass_d_140bpm_0.wav")
+            mysound.Play()
+            soundOFFPictureBox.Visible = True
+            soundOn_PictureBox.Visible = True
+        End If
+
+        home.hideOpenForms()
+
+        'canvas draw objects
+        gfxobj1 = CreateGraphics()
+        gfxobj2 = CreateGraphics()
+        gfxobj3 = CreateGraphics()
+        gfxobj4 = CreateGraphics()
+        gfxobj5 = CreateGraphics()
+        gfxobj6 = CreateGraphics()
+        gfxobj7 = CreateGraphics()
+        fireowrks_gfx1 = CreateGraphics()
+        fireowrks_gfx2 = CreateGraphics()
+        fireowrks_gfx3 = CreateGraphics()
+        fireowrks_gfx4 = CreateGraphics()
+        fireowrks_gfx5 = CreateGraphics()
+        close_gfx = CreateGraphics()
+
+        placeArrow()
+
+        ' The timers start only after the Graphics objects exist. MouseMove, the crash test and
+        ' the curtain all draw through them.
+        color_Timer.Enabled = True
+        crash_Timer.Enabled = True
+        Display_Timer.Enabled = True
+        enemy1_Timer.Enabled = True
+        enemy2_Timer.Enabled = True
+        enemy3_Timer.Enabled = True
+        enemy4_Timer.Enabled = True
+        LevelTimer.Enabled = True
+
+    End Sub
+
+
+    Private Sub Form17_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+        xloc = e.X
+        yloc = e.Y
+
+        If mouseon = 1 Then
+
+            ' Before color_Timer's first tick at 200 ms, thiscolor is still Nothing. counter is
+            ' then 0, so the trail starts in OrangeRed.
+            If thiscolor Is Nothing Then
+                pickcolor()
+            End If
+
+            ' Six small shapes are drawn at offsets around the stylus point to make a thick,
+            ' speckled trail. They go straight onto the form surface and are not kept, so
+            ' OnPaint's background repaint erases them.
+            gfxobj1.DrawRectangle(thiscolor, xloc + 1, yloc, 3, 3)
+            gfxobj2.DrawEllipse(thiscolor, xloc + 2, yloc + 2, 3, 3)
+            gfxobj3.DrawRectangle(thiscolor, xloc + 3, yloc, 3, 3)
+            gfxobj4.DrawRectangle(thiscolor, xloc, yloc + 1, 3, 3)
+            gfxobj5.DrawEllipse(thiscolor, xloc, yloc + 2, 3, 3)
+            gfxobj6.DrawRectangle(thiscolor, xloc - 1, yloc + 1, 3, 3)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Every stylus lift before the level is finished goes through WrongOrder. Connecting the dots
+    ''' therefore has to be one unbroken drag. levelDone stops this once box 21 is captured.
+    ''' </summary>
+    Private Sub Form17_MouseMove2(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+        If (levelDone <> 1) Then
+            WrongOrder()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' WrongOrder resets the attempt. It puts the arrow back on box 1, stops the five fireworks
+    ''' timers and restores their sizes, wipes the stylus trail by repainting the background, zeroes
+    ''' every capture flag, and shrinks the boxes back to 24 x 24.
+    ''' </summary>
+    Public Sub WrongOrder()
+
+
+        ' loosingLife is a one-shot latch. It makes sure a single failed attempt takes at most one
+        ' life, even though MouseUp and several crash-timer ticks can all reach WrongOrder.
+        If loosingLife = 1 Then
+            CTD_Options.lives = CTD_Options.lives - 1
+            updateLives()
+            loosingLife = 0
+        End If
+
+        placeArrow()
+
+        'reset timers for fw
+        fireworks_Timer.Enabled = False
+        fireworks_Timer2.Enabled = False
+        fireworks_Timer3.Enabled = False
+        fireworks_Timer4.Enabled = False
+        fireworks_Timer5.Enabled = False
+
+        'resets fx settings
+        fireworks_xfactor = 5
+        fireworks_yfactor = 5
+        fireworks_xfactor2 = 5
+        fireworks_yfactor2 = 5
+        fireworks_xfactor3 = 5
+        fireworks_yfactor3 = 5
+        fireworks_xfactor4 = 5
+        fireworks_yfactor4 = 5
+        fireworks_xfactor5 = 5
+        fireworks_yfactor5 = 5
+        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        ' All the gfxobj and fireworks Graphics come from CreateGraphics on this form. They draw
+        ' on the same surface, so clearing through gfxobj1 wipes every trail and effect, and
+        ' gfxobj7 then paints the background back.
+        gfxobj1.Clear(Color.Transparent)
+        gfxobj7.DrawImage(backgroundImage, _
+            Me.ClientRectangle, _
+            New System.Drawing.Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), _
+            System.Drawing.GraphicsUnit.Pixel)
+        capturedDots = 0
+        dot1status = 0
+        dot2status = 0
+        dot3status = 0
+        dot4status = 0
+        dot5status = 0
+        dot6status = 0
+        dot7status = 0
+        dot8status = 0
+        dot9status = 0
+        dot10status = 0
+        dot11status = 0
+        dot12status = 0
+        dot13status = 0
+        dot14status = 0
+        dot15status = 0
+        dot16status = 0
+        dot17status = 0
+        dot18status = 0
+        dot19status = 0
+        dot20status = 0
+        dot21status = 0
+        fwcounter = 0
+        fwcounter2 = 0
+        fwcounter3 = 0
+        fwcounter4 = 0
+        fwcounter5 = 0
+        crash_Timer.Enabled = True
+        enemy1_Timer.Enabled = True
+        enemy2_Timer.Enabled = True
+        box1.Width = 24
+        box1.Height = 24
+        box2.Width = 24
+        box2.Height = 24
+        box3.Width = 24
+        box3.Height = 24
+        box4.Width = 24
+        box4.Height = 24
+        box5.Width = 24
+        box5.Height = 24
+        box6.Width = 24
+        box6.Height = 24
+        box7.Width = 24
+        box7.Height = 24
+        box8.Width = 24
+        box8.Height = 24
+        box9.Width = 24
+        box9.Height = 24
+        box10.Width = 24
+        box10.Height = 24
+        box11.Width = 24
+        box11.Height = 24
+        box12.Width = 24
+        box12.Height = 24
+        box13.Width = 24
+        box13.Height = 24
+        box14.Width = 24
+        box14.Height = 24
+        box15.Width = 24
+        box15.Height = 24
+        box16.Width = 24
+        box16.Height = 24
+        box17.Width = 24
+        box17.Height = 24
+        box18.Width = 24
+        box18.Height = 24
+        box19.Width = 24
+        box19.Height = 24
+        box20.Width = 24
+        box20.Height = 24
+    End Sub
+
+    Public Sub ScrollScreen()
+
+    End Sub
+
+    ''' <summary>
+    ''' The position properties read and write the control's Left and Top directly. The hit tests
+    ''' and movers work in the form's client coordinates.
+    ''' </summary>
+    Public Property box1_Xpos() As Integer
+        Get
+            Return box1.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box1.Left = Value
+        End Set
+    End Property
+
+    Public Property box1_Ypos() As Integer
+        Get
+            Return box1.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box1.Top = Value
+        End Set
+    End Property
+
+    Public Property box2_Xpos() As Integer
+        Get
+            Return box2.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box2.Left = Value
+        End Set
+    End Property
+
+    Public Property box2_Ypos() As Integer
+        Get
+            Return box2.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box2.Top = Value
+        End Set
+    End Property
+
+    Public Property box3_Xpos() As Integer
+        Get
+            Return box3.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box3.Left = Value
+        End Set
+    End Property
+
+    Public Property box3_Ypos() As Integer
+        Get
+            Return box3.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box3.Top = Value
+        End Set
+    End Property
+
+    Public Property box4_Xpos() As Integer
+        Get
+            Return box4.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box4.Left = Value
+        End Set
+    End Property
+
+    Public Property box4_Ypos() As Integer
+        Get
+            Return box4.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box4.Top = Value
+        End Set
+    End Property
+
+    Public Property box5_Xpos() As Integer
+        Get
+            Return box5.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box5.Left = Value
+        End Set
+    End Property
+
+    Public Property box5_Ypos() As Integer
+        Get
+            Return box5.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box5.Top = Value
+        End Set
+    End Property
+
+    Public Property box6_Xpos() As Integer
+        Get
+            Return box6.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box6.Left = Value
+        End Set
+    End Property
+
+    Public Property box6_Ypos() As Integer
+        Get
+            Return box6.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box6.Top = Value
+        End Set
+    End Property
+
+    Public Property box7_Xpos() As Integer
+        Get
+            Return box7.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box7.Left = Value
+        End Set
+    End Property
+
+    Public Property box7_Ypos() As Integer
+        Get
+            Return box7.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box7.Top = Value
+        End Set
+    End Property
+
+    Public Property box8_Xpos() As Integer
+        Get
+            Return box8.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box8.Left = Value
+        End Set
+    End Property
+
+    Public Property box8_Ypos() As Integer
+        Get
+            Return box8.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box8.Top = Value
+        End Set
+    End Property
+
+    Public Property box9_Xpos() As Integer
+        Get
+            Return box9.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box9.Left = Value
+        End Set
+    End Property
+
+    Public Property box9_Ypos() As Integer
+        Get
+            Return box9.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box9.Top = Value
+        End Set
+    End Property
+
+    Public Property box10_Xpos() As Integer
+        Get
+            Return box10.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box10.Left = Value
+        End Set
+    End Property
+
+    Public Property box10_Ypos() As Integer
+        Get
+            Return box10.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box10.Top = Value
+        End Set
+    End Property
+
+    Public Property box11_Xpos() As Integer
+        Get
+            Return box11.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box11.Left = Value
+        End Set
+    End Property
+
+    Public Property box11_Ypos() As Integer
+        Get
+            Return box11.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box11.Top = Value
+        End Set
+    End Property
+
+    Public Property box12_Xpos() As Integer
+        Get
+            Return box12.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box12.Left = Value
+        End Set
+    End Property
+
+    Public Property box12_Ypos() As Integer
+        Get
+            Return box12.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box12.Top = Value
+        End Set
+    End Property
+
+    Public Property box13_Xpos() As Integer
+        Get
+            Return box13.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box13.Left = Value
+        End Set
+    End Property
+
+    Public Property box13_Ypos() As Integer
+        Get
+            Return box13.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box13.Top = Value
+        End Set
+    End Property
+
+    Public Property box14_Xpos() As Integer
+        Get
+            Return box14.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box14.Left = Value
+        End Set
+    End Property
+
+    Public Property box14_Ypos() As Integer
+        Get
+            Return box14.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box14.Top = Value
+        End Set
+    End Property
+
+    Public Property box15_Xpos() As Integer
+        Get
+            Return box15.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box15.Left = Value
+        End Set
+    End Property
+
+    Public Property box15_Ypos() As Integer
+        Get
+            Return box15.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box15.Top = Value
+        End Set
+    End Property
+
+    Public Property box16_Xpos() As Integer
+        Get
+            Return box16.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box16.Left = Value
+        End Set
+    End Property
+
+    Public Property box16_Ypos() As Integer
+        Get
+            Return box16.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box16.Top = Value
+        End Set
+    End Property
+
+    Public Property box17_Xpos() As Integer
+        Get
+            Return box17.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box17.Left = Value
+        End Set
+    End Property
+
+    Public Property box17_Ypos() As Integer
+        Get
+            Return box17.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box17.Top = Value
+        End Set
+    End Property
+
+    Public Property box18_Xpos() As Integer
+        Get
+            Return box18.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box18.Left = Value
+        End Set
+    End Property
+
+    Public Property box18_Ypos() As Integer
+        Get
+            Return box18.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box18.Top = Value
+        End Set
+    End Property
+
+    Public Property box19_Xpos() As Integer
+        Get
+            Return box19.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box19.Left = Value
+        End Set
+    End Property
+
+    Public Property box19_Ypos() As Integer
+        Get
+            Return box19.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box19.Top = Value
+        End Set
+    End Property
+
+    Public Property box20_Xpos() As Integer
+        Get
+            Return box20.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box20.Left = Value
+        End Set
+    End Property
+
+    Public Property box20_Ypos() As Integer
+        Get
+            Return box20.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box20.Top = Value
+        End Set
+    End Property
+
+    Public Property box21_Xpos() As Integer
+        Get
+            Return box21.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box21.Left = Value
+        End Set
+    End Property
+
+    Public Property box21_Ypos() As Integer
+        Get
+            Return box21.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box21.Top = Value
+        End Set
+    End Property
+
+    Public Property arrow_Xpos() As Integer
+        Get
+            Return arrow.Left
+        End Get
+        Set(ByVal Value As Integer)
+            arrow.Left = Value
+        End Set
+    End Property
+
+    Public Property arrow_Ypos() As Integer
+        Get
+            Return arrow.Top
+        End Get
+        Set(ByVal Value As Integer)
+            arrow.Top = Value
+        End Set
+    End Property
+
+    Private Sub color_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles color_Timer.Tick
+        ' Rnd returns a value in [0, 1), so Int(Rnd() * 5) is 0 to 4. Both pens are chosen from
+        ' the same counter, which keeps the trail colour and the fireworks colour paired.
+        counter = Int(Rnd() * 5) ' generate a # between 0 and 4
+        pickcolor()
+        pickcolor2()
+    End Sub
+
+    Public Sub pickcolor()
+        If counter = 0 Then
+            thiscolor = New Pen(Color.OrangeRed)
+        End If
+        If counter = 1 Then
+            thiscolor = New Pen(Color.Tomato)
+        End If
+        If counter = 2 Then
+            thiscolor = New Pen(Color.Plum)
+        End If
+        If counter = 3 Then
+            thiscolor = New Pen(Color.LightSkyBlue)
+        End If
+        If counter = 4 Then
+            thiscolor = New Pen(Color.Aqua)
+        End If
+        If counter = 5 Then
+            thiscolor = New Pen(Color.Yellow)
+        End If
+    End Sub
+
+    Public Sub pickcolor2()
+        If counter = 0 Then
+            thiscolor2 = New Pen(Color.CornflowerBlue)
+        End If
+        If counter = 1 Then
+            thiscolor2 = New Pen(Color.SeaGreen)
+        End If
+        If counter = 2 Then
+            thiscolor2 = New Pen(Color.AntiqueWhite)
+        End If
+        If counter = 3 Then
+            thiscolor2 = New Pen(Color.PapayaWhip)
+        End If
+        If counter = 4 Then
+            thiscolor2 = New Pen(Color.AntiqueWhite)
+        End If
+        If counter = 5 Then
+            thiscolor2 = New Pen(Color.Orchid)
+        End If
+    End Sub
+
+    Private Sub crash_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles crash_Timer.Tick
+
+
+        ' The crash timer polls the last stylus point every 24 ms instead of reacting to
+        ' MouseMove. A box counts only if that point is still inside it when the tick fires. The
+        ' tests are strict, so a point on a box's edge pixel never counts. xloc and yloc keep
+        ' their last values after the stylus lifts, so a moving box that drifts under that point
+        ' is still tested against it.
+        If xloc > box1_Xpos And xloc < ((box1_Xpos) + box1.Width) And yloc < ((box1_Ypos) + box1.Height) And yloc > box1_Ypos And capturedDots = 0 Then
+
+
+            ' Width and Height are Integers, so the 1.2 scale is rounded. For a 24 px box, 24 *
+            ' 1.2 = 28.8 gives 29. The grown size also widens the hit area tested on later ticks.
+            box1.Width = box1.Width * 1.2
+            box1.Height = box1.Height * 1.2
+            capturedDots = 1
+            dot1status = 1
+
+            'Place arrow to next dot
+            arrow_Xpos = box2_Xpos - arrow.Width
+            arrow_Ypos = box2_Ypos
+
+            ' The life-loss latch is re-armed only by capturing box 1. After WrongOrder takes one
+            ' life, further wrong touches and stylus lifts cost nothing until box 1 is captured
+            ' again.
+            loosingLife = 1
+            continueGame()
+
+        End If
+        ' Each later box follows one rule. It is captured only when capturedDots equals its number
+        ' minus one and every earlier dotNstatus is 1. Touching it while fewer dots are held calls
+        ' WrongOrder. Touching it while as many or more are held, such as passing back over an
+        ' already captured box, does nothing.
+        If xloc > box2_Xpos And xloc < ((box2_Xpos) + box2.Width) And yloc < ((box2_Ypos) + box2.Height) And yloc > box2_Ypos Then
+            If capturedDots = 1 And dot1status = 1 Then
+                box2.Width = box2.Width * 1.2
+                box2.Height = box2.Height * 1.2
+                capturedDots = 2
+                dot2status = 1
+
+                'Place arrow to next dot
+                arrow_Xpos = box3_Xpos - arrow.Width
+                arrow_Ypos = box3_Ypos
+
+                continueGame()
+            ElseIf capturedDots < 1 Then
+                WrongOrder()
+
+            End If
+        End If
+
+        If xloc > box3_Xpos And xloc < ((box3_Xpos) + box3.Width) And yloc < ((box3_Ypos) + box3.Height) And yloc > box3_Ypos Then
+            If capturedDots = 2 And dot1status = 1 And dot2status = 1 Then
+                box3.Width = box3.Width * 1.2
+                box3.Height = box3.Height * 1.2
+                capturedDots = 3
+                dot3status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box4_Xpos - arrow.Width
+                arrow_Ypos = box4_Ypos
+                continueGame()
+            ElseIf capturedDots < 2 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box4_Xpos And xloc < ((box4_Xpos) + box4.Width) And yloc < ((box4_Ypos) + box4.Height) And yloc > box4_Ypos Then
+            If capturedDots = 3 And dot1status = 1 And dot2status = 1 And dot3status = 1 Then
+                box4.Width = box4.Width * 1.2
+                box4.Height = box4.Height * 1.2
+                capturedDots = 4
+                dot4status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box5_Xpos - arrow.Width
+                arrow_Ypos = box5_Ypos
+                continueGame()
+            ElseIf capturedDots < 3 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box5_Xpos And xloc < ((box5_Xpos) + box5.Width) And yloc < ((box5_Ypos) + box5.Height) And yloc > box5_Ypos Then
+            If capturedDots = 4 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 Then
+                box5.Width = box5.Width * 1.2
+                box5.Height = box5.Height * 1.2
+                capturedDots = 5
+                dot5status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box6_Xpos - arrow.Width
+                arrow_Ypos = box6_Ypos
+                continueGame()
+            ElseIf capturedDots < 4 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box6_Xpos And xloc < ((box6_Xpos) + box6.Width) And yloc < ((box6_Ypos) + box6.Height) And yloc > box6_Ypos Then
+            If capturedDots = 5 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 Then
+                box6.Width = box6.Width * 1.2
+                box6.Height = box6.Height * 1.2
+                capturedDots = 6
+                dot6status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box7_Xpos - arrow.Width
+                arrow_Ypos = box7_Ypos
+                continueGame()
+            ElseIf capturedDots < 5 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box7_Xpos And xloc < ((box7_Xpos) + box7.Width) And yloc < ((box7_Ypos) + box7.Height) And yloc > box7_Ypos Then
+            If capturedDots = 6 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 Then
+                box7.Width = box7.Width * 1.2
+                box7.Height = box7.Height * 1.2
+                capturedDots = 7
+                dot7status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box8_Xpos - arrow.Width
+                arrow_Ypos = box8_Ypos
+                continueGame()
+            ElseIf capturedDots < 6 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box8_Xpos And xloc < ((box8_Xpos) + box8.Width) And yloc < ((box8_Ypos) + box8.Height) And yloc > box8_Ypos Then
+            If capturedDots = 7 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 Then
+                box8.Width = box8.Width * 1.2
+                box8.Height = box8.Height * 1.2
+                capturedDots = 8
+                dot8status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box9_Xpos - arrow.Width
+                arrow_Ypos = box9_Ypos
+                continueGame()
+            ElseIf capturedDots < 7 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box9_Xpos And xloc < ((box9_Xpos) + box9.Width) And yloc < ((box9_Ypos) + box9.Height) And yloc > box9_Ypos Then
+            If capturedDots = 8 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 Then
+                box9.Width = box9.Width * 1.2
+                box9.Height = box9.Height * 1.2
+                capturedDots = 9
+                dot9status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box10_Xpos - arrow.Width
+                arrow_Ypos = box10_Ypos
+            ElseIf capturedDots < 8 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box10_Xpos And xloc < ((box10_Xpos) + box10.Width) And yloc < ((box10_Ypos) + box10.Height) And yloc > box10_Ypos Then
+            If capturedDots = 9 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 Then
+                box10.Width = box10.Width * 1.2
+                box10.Height = box10.Height * 1.2
+                capturedDots = 10
+                dot10status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box11_Xpos - arrow.Width
+                arrow_Ypos = box11_Ypos
+            ElseIf capturedDots < 9 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box11_Xpos And xloc < ((box11_Xpos) + box11.Width) And yloc < ((box11_Ypos) + box11.Height) And yloc > box11_Ypos Then
+            If capturedDots = 10 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 Then
+                box11.Width = box11.Width * 1.2
+                box11.Height = box11.Height * 1.2
+                capturedDots = 11
+                dot11status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box12_Xpos - arrow.Width
+                arrow_Ypos = box12_Ypos
+                continueGame()
+            ElseIf capturedDots < 10 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box12_Xpos And xloc < ((box12_Xpos) + box12.Width) And yloc < ((box12_Ypos) + box12.Height) And yloc > box12_Ypos Then
+            If capturedDots = 11 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 Then
+                box12.Width = box12.Width * 1.2
+                box12.Height = box12.Height * 1.2
+                capturedDots = 12
+                dot12status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box13_Xpos - arrow.Width
+                arrow_Ypos = box13_Ypos
+                continueGame()
+            ElseIf capturedDots < 11 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box13_Xpos And xloc < ((box13_Xpos) + box13.Width) And yloc < ((box13_Ypos) + box13.Height) And yloc > box13_Ypos Then
+            If capturedDots = 12 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 Then
+                box13.Width = box13.Width * 1.2
+                box13.Height = box13.Height * 1.2
+                capturedDots = 13
+                dot13status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box14_Xpos - arrow.Width
+                arrow_Ypos = box14_Ypos
+                continueGame()
+            ElseIf capturedDots < 12 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box14_Xpos And xloc < ((box14_Xpos) + box14.Width) And yloc < ((box14_Ypos) + box14.Height) And yloc > box14_Ypos Then
+            If capturedDots = 13 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 Then
+                box14.Width = box14.Width * 1.2
+                box14.Height = box14.Height * 1.2
+                capturedDots = 14
+                dot14status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box15_Xpos - arrow.Width
+                arrow_Ypos = box15_Ypos
+                continueGame()
+            ElseIf capturedDots < 13 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box15_Xpos And xloc < ((box15_Xpos) + box15.Width) And yloc < ((box15_Ypos) + box15.Height) And yloc > box15_Ypos Then
+            If capturedDots = 14 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 Then
+                box15.Width = box15.Width * 1.2
+                box15.Height = box15.Height * 1.2
+                capturedDots = 15
+                dot15status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box16_Xpos - arrow.Width
+                arrow_Ypos = box16_Ypos
+            ElseIf capturedDots < 14 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box16_Xpos And xloc < ((box16_Xpos) + box16.Width) And yloc < ((box16_Ypos) + box16.Height) And yloc > box16_Ypos Then
+            If capturedDots = 15 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 Then
+                box16.Width = box16.Width * 1.2
+                box16.Height = box16.Height * 1.2
+                capturedDots = 16
+                dot16status = 1
+                'Place arrow to next dot
+                arrow_Xpos = box17_Xpos - arrow.Width
+                arrow_Ypos = box17_Ypos
+            ElseIf capturedDots < 15 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box17_Xpos And xloc < ((box17_Xpos) + box17.Width) And yloc < ((box17_Ypos) + box17.Height) And yloc > box17_Ypos Then
+            If capturedDots = 16 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 And dot16status = 1 Then
+                box17.Width = box17.Width * 1.2
+                box17.Height = box17.Height * 1.2
+                capturedDots = 17
+                dot17status = 1
+                ' From box 17 onward, the next target moves. The fixed arrow is hidden, and
+                ' showArrow picks which moving-box timer redraws the arrow each tick: 1 for box
+                ' 18, 2 for box 19, 3 for box 20, 4 for box 21.
+                arrow.Visible = False
+                showArrow = 1
+            ElseIf capturedDots < 16 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box18_Xpos And xloc < ((box18_Xpos) + box18.Width) And yloc < ((box18_Ypos) + box18.Height) And yloc > box18_Ypos Then
+            If capturedDots = 17 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 And dot16status = 1 And dot17status = 1 Then
+                box18.Width = box18.Width * 1.2
+                box18.Height = box18.Height * 1.2
+                capturedDots = 18
+                dot18status = 1
+                ' Stopping enemy1 freezes box 18 where it was captured. showArrow = 2 then hands
+                ' the arrow to box 19's timer.
+                enemy1_Timer.Enabled = False
+                arrow.Visible = False
+                showArrow = 2
+            ElseIf capturedDots < 17 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box19_Xpos And xloc < ((box19_Xpos) + box19.Width) And yloc < ((box19_Ypos) + box19.Height) And yloc > box19_Ypos Then
+            If capturedDots = 18 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 And dot16status = 1 And dot17status = 1 And dot18status = 1 Then
+                box19.Width = box19.Width * 1.2
+                box19.Height = box19.Height * 1.2
+                capturedDots = 19
+                dot19status = 1
+                enemy2_Timer.Enabled = False
+                arrow.Visible = False
+                showArrow = 3
+            ElseIf capturedDots < 18 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box20_Xpos And xloc < ((box20_Xpos) + box20.Width) And yloc < ((box20_Ypos) + box20.Height) And yloc > box20_Ypos Then
+            If capturedDots = 19 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 And dot16status = 1 And dot17status = 1 And dot18status = 1 And dot19status = 1 Then
+                box20.Width = box20.Width * 1.2
+                box20.Height = box20.Height * 1.2
+                capturedDots = 20
+                dot20status = 1
+                enemy3_Timer.Enabled = False
+                arrow.Visible = False
+                showArrow = 4
+            ElseIf capturedDots < 19 Then
+                WrongOrder()
+
+            End If
+        End If
+        If xloc > box21_Xpos And xloc < ((box21_Xpos) + box21.Width) And yloc < ((box21_Ypos) + box21.Height) And yloc > box21_Ypos Then
+            If capturedDots = 20 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 And dot15status = 1 And dot16status = 1 And dot17status = 1 And dot18status = 1 And dot19status = 1 And dot20status = 1 Then
+                box21.Width = box21.Width * 1.2
+                box21.Height = box21.Height * 1.2
+                capturedDots = 21
+                dot21status = 1
+                enemy4_Timer.Enabled = False
+                ' Capturing box 21 is the only way into endLevel.
+                endLevel()
+            ElseIf capturedDots < 20 Then
+                WrongOrder()
+
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Each dotNfx draws an outline rectangle anchored at the box's current top-left corner. As the
+    ''' factors grow, the rectangle spreads right and down.
+    ''' </summary>
+    Public Sub dot1fx()
+        fireowrks_gfx1.DrawRectangle(thiscolor2, box1_Xpos, box1_Ypos, fireworks_xfactor, fireworks_yfactor)
+    End Sub
+
+    Public Sub dot2fx()
+        fireowrks_gfx2.DrawRectangle(thiscolor2, box2_Xpos, box2_Ypos, fireworks_xfactor2, fireworks_yfactor2)
+    End Sub
+    Public Sub dot3fx()
+        fireowrks_gfx3.DrawRectangle(thiscolor2, box3_Xpos, box3_Ypos, fireworks_xfactor3, fireworks_yfactor3)
+    End Sub
+    Public Sub dot4fx()
+        fireowrks_gfx4.DrawRectangle(thiscolor2, box4_Xpos, box4_Ypos, fireworks_xfactor4, fireworks_yfactor4)
+    End Sub
+    Public Sub dot5fx()
+        fireowrks_gfx5.DrawRectangle(thiscolor2, box5_Xpos, box5_Ypos, fireworks_xfactor5, fireworks_yfactor5)
+    End Sub
+
+    ''' <summary>
+    ''' levelDone is set first so a stylus lift during the curtain no longer counts as a wrong
+    ''' order. When gameover is 1, the curtain and the move to the next level are skipped.
+    ''' </summary>
+    Public Sub endLevel()
+        levelDone = 1
+        If gameover = 0 Then
+            Display_Timer.Enabled = False
+            crash_Timer.Enabled = False
+            close_curtain_Timer.Enabled = True
+        End If
+    End Sub
+
+    Public Sub continueGame()
+
+        crash_Timer.Enabled = True
+
+    End Sub
+
+    ''' <summary>
+    ''' Ticks 1 to 49 each grow and draw the rectangle. Tick 50 does nothing, and tick 51 stops the
+    ''' timer. The width ends at 5 + 3 * 49 = 152.
+    ''' </summary>
+    Private Sub fireworks_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer.Tick
+        fwcounter = fwcounter + 1 ' increment counter
+        If fwcounter < 50 Then ' if counter < 50 then resize dot
+
+            fireworks_xfactor = fireworks_xfactor + 3
+            ' The factors are Integers, so 5 + 1.3 = 6.3 is stored as 6. Each tick adds 1 to the
+            ' height and 3 to the width.
+            fireworks_yfactor = fireworks_yfactor + 1.3
+            dot1fx() ' draw the dot
+        End If
+        If fwcounter > 50 Then
+            fireworks_Timer.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub fireworks_Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer2.Tick
+        fwcounter2 = fwcounter2 + 1 ' increment counter
+        If fwcounter2 < 50 Then ' if counter < 50 then resize dot
+
+            fireworks_xfactor2 = fireworks_xfactor2 + 3
+            fireworks_yfactor2 = fireworks_yfactor2 + 1.3
+            dot2fx() ' draw the dot
+        End If
+        If fwcounter2 > 50 Then
+            fireworks_Timer2.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub fireworks_Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer3.Tick
+        fwcounter3 = fwcounter3 + 1 ' increment counter
+        If fwcounter3 < 50 Then ' if counter < 50 then resize dot
+
+            fireworks_xfactor3 = fireworks_xfactor3 + 3
+            fireworks_yfactor3 = fireworks_yfactor3 + 1.3
+            dot3fx() ' draw the dot
+        End If
+        If fwcounter3 > 50 Then
+            fireworks_Timer3.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub fireworks_Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer4.Tick
+        fwcounter4 = fwcounter4 + 1 ' increment counter
+        If fwcounter4 < 50 Then ' if counter < 50 then resize dot
+
+            fireworks_xfactor4 = fireworks_xfactor4 + 3
+            fireworks_yfactor4 = fireworks_yfactor4 + 1.3
+            dot4fx() ' draw the dot
+        End If
+        If fwcounter4 > 50 Then
+            fireworks_Timer4.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub fireworks_Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer5.Tick
+        fwcounter5 = fwcounter5 + 1 ' increment counter
+        If fwcounter5 < 50 Then ' if counter < 50 then resize dot
+
+            fireworks_xfactor5 = fireworks_xfactor5 + 3
+            fireworks_yfactor5 = fireworks_yfactor5 + 1.3
+            dot5fx() ' draw the dot
+        End If
+        If fwcounter5 > 50 Then
+            fireworks_Timer5.Enabled = False
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' This clock advances the shared Form1 counters, so the time keeps adding up across levels.
+    ''' With the 50 ms interval, ten ticks make one counted second, which is nominally 500 ms.
+    ''' millisec_Label therefore shows only 0 to 9.
+    ''' </summary>
+    Private Sub Display_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Display_Timer.Tick
+        '*** timer code
+        '***increment milliseconds time ***
+        Form1.milliseconds = Form1.milliseconds + 1
+
+        '*** increment timer object and when seconds gets to 60, reset seconds to 0 and increment minutes
+        If Form1.milliseconds = 10 Then  'Add another 0 for regular millisecond counter or subtract a 0 for fast millisecond counter
+            Form1.seconds = Form1.seconds + 1
+            Form1.milliseconds = 0
+        End If
+
+        If Form1.seconds = 60 Then
+            Form1.minutes = Form1.minutes + 1
+            Form1.seconds = 0
+        End If
+
+        minutes_Label.Text = Form1.minutes
+        millisec_Label.Text = Form1.milliseconds
+        sec_Label.Text = Form1.seconds
+
+        '--end timer code
+    End Sub
+
+    ''' <summary>
+    ''' placeArrow always resets showArrow to 0, so none of the moving-box timers redraws the arrow.
+    ''' The arrow is shown only when CTD_Options.arrowState is 1. Otherwise its visibility is left
+    ''' as it is.
+    ''' </summary>
+    Public Sub placeArrow()
+        showArrow = 0
+        If CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box1_Xpos - arrow.Width
+            arrow_Ypos = box1_Ypos
+        End If
+    End Sub
+
+    Public Sub placeDots()
+
+        '************Set these numbers to the bounderies for random numbers...this will make the dots show up within these lower and upper limits *****************
+
+        Dim Generator As System.Random = New System.Random(System.DateTime.Now.Ticks And &H7FFFFFFF) '***Code for random number that will reduce likelinood of repeaters with faster cycle times in loop
+        ' Random.Next excludes its upper bound. Next(25, 30) gives 25 to 29.
+        box1_randomX = Generator.Next(25, 30)
+        box1_randomY = Generator.Next(15, 20)
+        box2_randomX = Generator.Next(54, 60)
+        box2_randomY = Generator.Next(52, 60)
+        box3_randomX = Generator.Next(85, 90)
+        box3_randomY = Generator.Next(82, 87)
+        box4_randomX = Generator.Next(122, 130)
+        box4_randomY = Generator.Next(110, 115)
+        box5_randomX = Generator.Next(152, 155)
+        box5_randomY = Generator.Next(140, 145)
+        box6_randomX = Generator.Next(122, 130)
+        box6_randomY = Generator.Next(167, 170)
+        box7_randomX = Generator.Next(85, 90)
+        box7_randomY = Generator.Next(190, 195)
+        box8_randomX = Generator.Next(130, 135)
+        box8_randomY = Generator.Next(234, 239)
+        box9_randomX = Generator.Next(202, 210)
+        box9_randomY = Generator.Next(234, 239)
+        box10_randomX = Generator.Next(25, 30)
+        box10_randomY = Generator.Next(234, 239)
+        box11_randomX = Generator.Next(75, 80)
+        box11_randomY = Generator.Next(234, 239)
+        box12_randomX = Generator.Next(150, 180)
+        box12_randomY = Generator.Next(25, 50)
+        box13_randomX = Generator.Next(140, 170)
+        box13_randomY = Generator.Next(60, 80)
+
+
+        '***** Assign the random numbers to the dots (assign the "_Xpos" and "_Ypos" to the numbers) *****************
+
+        box1_Xpos = box1_randomX
+        box1_Ypos = box1_randomY
+        box2_Xpos = box2_randomX
+        box2_Ypos = box2_randomY
+        box3_Xpos = box3_randomX
+        box3_Ypos = box3_randomY
+        box4_Xpos = box4_randomX
+        box4_Ypos = box4_randomY
+        box5_Xpos = box5_randomX
+        box5_Ypos = box5_randomY
+        box6_Xpos = box6_randomX
+        box6_Ypos = box6_randomY
+        box7_Xpos = box7_randomX
+        box7_Ypos = box7_randomY
+        box8_Xpos = box8_randomX
+        box8_Ypos = box8_randomY
+        box9_Xpos = box9_randomX
+        box9_Ypos = box9_randomY
+        box10_Xpos = box10_randomX
+        box10_Ypos = box10_randomY
+        box11_Xpos = box11_randomX
+        box11_Ypos = box11_randomY
+        box12_Xpos = box12_randomX
+        box12_Ypos = box12_randomY
+        box13_Xpos = box13_randomX
+        box13_Ypos = box13_randomY
+
+    End Sub
+
+    ''' <summary>
+    ''' The curtain runs at 8 ms per tick. Each tick hides the play controls, blocks trail drawing,
+    ''' and draws one horizontal line from curtainX to x = 240 at row curtainY, then moves down a
+    ''' row. Ticks 1 to 319 cover rows 0 to 318. Tick 320 stops the timer and opens Form44.
+    ''' </summary>
+    Private Sub close_curtain_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles close_curtain_Timer.Tick
+
+        LevelTimer.Enabled = False
+        Display_Timer.Enabled = False
+        level_Panel.Visible = True
+        ' The sound icons are hidden once the curtain starts.
+        soundOFFPictureBox.Visible = False
+        soundOn_PictureBox.Visible = False
+
+
+        box1.Visible = False
+        box2.Visible = False
+        box3.Visible = False
+        box4.Visible = False
+        box5.Visible = False
+        box6.Visible = False
+        box7.Visible = False
+        box8.Visible = False
+        box9.Visible = False
+        box10.Visible = False
+        box11.Visible = False
+        box12.Visible = False
+        box13.Visible = False
+        box14.Visible = False
+        box15.Visible = False
+        box16.Visible = False
+        box17.Visible = False
+        box18.Visible = False
+        box19.Visible = False
+        box20.Visible = False
+        box21.Visible = False
+        crayon1.Visible = False
+        crayon2.Visible = False
+        crayon3.Visible = False
+        crayon4.Visible = False
+        crayon5.Visible = False
+        arrow.Visible = False
+        curtainCounter = curtainCounter + 1
+        ' Setting mouseon to 0 stops MouseMove from drawing trail marks over the curtain. Nothing
+        ' in this form sets it back to 1.
+        mouseon = 0
+
+        '*******Create curtain effect*************
+
+
+        If curtainCounter > 0 And curtainCounter < 320 Then
+            sec_Label.Visible = False
+            timeLabel.Visible = False
+            millisec_Label.Visible = False
+            minutes_Label.Visible = False
+            Label2.Visible = False
+            Label1.Visible = False
+            PictureBox1.Visible = False
+            Panel1.Visible = False
+
+            ' thiscolor is replaced every 200 ms by color_Timer, so the curtain lines change
+            ' colour in bands as they go down.
+            close_gfx.DrawLine(thiscolor, curtainX, curtainY, 240, curtainY)
+            curtainY = curtainY + 1
+        End If
+
+        If curtainCounter > 270 Then
+            Label1.Visible = False
+        End If
+
+        If curtainCounter >= 320 Then
+
+            color_Timer.Enabled = False
+            close_curtain_Timer.Enabled = False
+            formTracker.frmForm44 = New Form44
+            formTracker.frmForm44.Show()
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Box 18 bounces inside the 240 x 320 client area. A direction sign flips when the box's edge
+    ''' reaches a border, and only then does the box move, so one tick can push it at most one step
+    ''' past the edge. The step sizes are shared through CTD_Options.
+    ''' </summary>
+    Private Sub enemy1_Timer_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy1_Timer.Tick
+        If box18_Ypos >= (320 - box18.Height) Then
+            CTD_Options.ymov = CTD_Options.ymov * -1
+        End If
+        If box18_Ypos <= 0 Then
+            CTD_Options.ymov = CTD_Options.ymov * -1
+        End If
+        If box18_Xpos >= (240 - box18.Width) Then
+            CTD_Options.xmov = CTD_Options.xmov * -1
+        End If
+        If box18_Xpos <= 0 Then
+            CTD_Options.xmov = CTD_Options.xmov * -1
+        End If
+        ' Here the arrow follows box 18 using its position before this tick's move. Boxes 19 to 21
+        ' update the arrow after their move.
+        If showArrow = 1 And CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box18_Xpos - arrow.Width
+            arrow_Ypos = box18_Ypos
+        End If
+
+        ' Box 18 adds its steps, while boxes 19 to 21 subtract theirs. A sign flip from the border
+        ' checks reverses each of them either way.
+        box18_Ypos = box18_Ypos + CTD_Options.ymov
+        box18_Xpos = box18_Xpos + CTD_Options.xmov
+    End Sub
+
+    ''' <summary>
+    ''' Boxes 19, 20 and 21 keep moving until they are captured. Capturing a box turns off its own
+    ''' timer, which freezes it in place.
+    ''' </summary>
+    Private Sub enemy2_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy2_Timer.Tick
+        If box19_Ypos >= (320 - box19.Height) Then
+            CTD_Options.ymov2 = CTD_Options.ymov2 * -1
+        End If
+        If box19_Ypos <= 0 Then
+            CTD_Options.ymov2 = CTD_Options.ymov2 * -1
+        End If
+        If box19_Xpos >= (240 - box19.Width) Then
+            CTD_Options.xmov2 = CTD_Options.xmov2 * -1
+        End If
+        If box19_Xpos <= 0 Then
+            CTD_Options.xmov2 = CTD_Options.xmov2 * -1
+        End If
+
+        box19_Ypos = box19_Ypos - CTD_Options.ymov2
+        box19_Xpos = box19_Xpos - CTD_Options.xmov2
+        If showArrow = 2 And CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box19_Xpos - arrow.Width
+            arrow_Ypos = box19_Ypos
+        End If
+    End Sub
+
+    Private Sub enemy3_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy3_Timer.Tick
+        If box20_Ypos >= (320 - box20.Height) Then
+            CTD_Options.ymov3 = CTD_Options.ymov3 * -1
+        End If
+        If box20_Ypos <= 0 Then
+            CTD_Options.ymov3 = CTD_Options.ymov3 * -1
+        End If
+        If box20_Xpos >= (240 - box20.Width) Then
+            CTD_Options.xmov3 = CTD_Options.xmov3 * -1
+        End If
+        If box20_Xpos <= 0 Then
+            CTD_Options.xmov3 = CTD_Options.xmov3 * -1
+        End If
+
+        box20_Ypos = box20_Ypos - CTD_Options.ymov3
+        box20_Xpos = box20_Xpos - CTD_Options.xmov3
+
+        If showArrow = 3 And CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box20_Xpos - arrow.Width
+            arrow_Ypos = box20_Ypos
+        End If
+    End Sub
+
+    Private Sub enemy4_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy4_Timer.Tick
+        If box21_Ypos >= (320 - box21.Height) Then
+            CTD_Options.ymov4 = CTD_Options.ymov4 * -1
+        End If
+        If box21_Ypos <= 0 Then
+            CTD_Options.ymov4 = CTD_Options.ymov4 * -1
+        End If
+        If box21_Xpos >= (240 - box21.Width) Then
+            CTD_Options.xmov4 = CTD_Options.xmov4 * -1
+        End If
+        If box21_Xpos <= 0 Then
+            CTD_Options.xmov4 = CTD_Options.xmov4 * -1
+        End If
+
+        box21_Ypos = box21_Ypos - CTD_Options.ymov4
+        box21_Xpos = box21_Xpos - CTD_Options.xmov4
+
+        If showArrow = 4 And CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box21_Xpos - arrow.Width
+            arrow_Ypos = box21_Ypos
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The clocks pause while the modal question is open. Yes stops every game timer and swaps in a
+    ''' fresh home form. If one already exists, it is closed before the new one is made. No and
+    ''' Cancel both resume the clocks and restart the music when sound is on.
+    ''' </summary>
+    Private Sub PictureBox1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+        Display_Timer.Enabled = False
+        LevelTimer.Enabled = False
+        Dim response As MsgBoxResult
+        Dim exitSound As New sound_stop(strAppDir & "\stellar_0.wav")
+        exitSound.Play()
+
+        response = MsgBox("Do you really want to exit this level and return to the main menu?", MsgBoxStyle.YesNoCancel, "ElroVo")
+
+        If response = MsgBoxResult.Yes Then
+
+            color_Timer.Enabled = False
+            crash_Timer.Enabled = False
+            Display_Timer.Enabled = False
+            close_curtain_Timer.Enabled = False
+            enemy1_Timer.Enabled = False
+            enemy2_Timer.Enabled = False
+            enemy3_Timer.Enabled = False
+            enemy4_Timer.Enabled = False
+
+            If formTracker.frmhome Is Nothing Then
+                formTracker.frmhome = New home()
+            Else
+                formTracker.frmhome.Close()
+                formTracker.frmhome = New home()
+            End If
+
+            formTracker.frmhome.Show()
+
+        Else
+            Display_Timer.Enabled = True
+            LevelTimer.Enabled = True
+            If CTD_Options.soundState = 1 Then
+                Dim mysound As New Sound(strAppDir & "\hard_acid_bass_d_140bpm_0.wav")
+                mysound.Play()
+            End If
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' The crayons fill from crayon1 upward, one per life. For example, 3 lives show crayon1 to
+    ''' crayon3 and hide crayon4 and crayon5.
+    ''' </summary>
+    Public Sub updateLives()
+        If CTD_Options.lives = 5 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = True
+            crayon5.Visible = True
+        End If
+        If CTD_Options.lives = 4 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = True
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 3 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 2 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 1 Then
+            crayon1.Visible = True
+            crayon2.Visible = False
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        ' Zero lives ends the game here. The hit tests, the shared clock and the moving boxes
+        ' stop, the try-again image appears, and gameover blocks endLevel. A lives value outside 0
+        ' to 5 matches no branch and leaves the crayons as they were.
+        If CTD_Options.lives = 0 Then
+            crayon1.Visible = False
+            crayon2.Visible = False
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+            crash_Timer.Enabled = False
+            Display_Timer.Enabled = False
+            enemy1_Timer.Enabled = False
+            enemy2_Timer.Enabled = False
+            enemy3_Timer.Enabled = False
+            enemy4_Timer.Enabled = False
+            try_again.Visible = True
+            gameover = 1
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Try again stops all game timers so nothing keeps ticking behind the new home form. The home
+    ''' form is then rebuilt the same way as for the exit button.
+    ''' </summary>
+    Private Sub try_again_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles try_again.Click
+
+        color_Timer.Enabled = False
+        crash_Timer.Enabled = False
+        Display_Timer.Enabled = False
+        close_curtain_Timer.Enabled = False
+        enemy1_Timer.Enabled = False
+        enemy2_Timer.Enabled = False
+        enemy3_Timer.Enabled = False
+        enemy4_Timer.Enabled = False
+
+        If formTracker.frmhome Is Nothing Then
+            formTracker.frmhome = New home()
+        Else
+            formTracker.frmhome.Close()
+            formTracker.frmhome = New home()
+        End If
+
+
+        formTracker.frmhome.Show()
+
+
+    End Sub
+
+
+    ''' <summary>
+    ''' This is the level's own clock, shown on level_Panel at the end. The designer sets no
+    ''' interval, so the Timer default of 100 ms applies and ten ticks make one second. It stops
+    ''' when the curtain starts.
+    ''' </summary>
+    Private Sub LevelTimer_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LevelTimer.Tick
+        '*** timer code
+        '***increment milliseconds time ***
+        milliseconds1 = milliseconds1 + 1
+
+        '*** increment timer object and when seconds gets to 60, reset seconds to 0 and increment minutes
+        If milliseconds1 = 10 Then  'Add another 0 for regular millisecond counter or subtract a 0 for fast millisecond counter
+            seconds1 = seconds1 + 1
+            milliseconds1 = 0
+        End If
+
+        If seconds1 = 60 Then
+            minutes1 = minutes1 + 1
+            seconds1 = 0
+        End If
+
+        minutes_Label2.Text = minutes1
+        sec_Label2.Text = seconds1
+        millisec_Label2.Text = milliseconds1
+
+        '--end timer code
+    End Sub
+
+    Private Sub soundOn_PictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles soundOn_PictureBox.Click
+        Dim mysound As New Sound(strAppDir & "\hard_acid_bass_d_140bpm_0.wav")
+        mysound.Play()
+    End Sub
+
+    Private Sub soundOFFPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles soundOFFPictureBox.Click
+        Dim exitSound As New sound_stop(strAppDir & "\stellar_0.wav")
+        exitSound.Play()
+    End Sub
+
+End Class
