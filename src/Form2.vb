@@ -99,7 +99,7 @@ Public Sub New()
 
         ' The bitmap must exist before the first paint. A missing bg2.gif makes the constructor
         ' throw.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         'This call is required by the Form Designer.
         InitializeComponent()
@@ -222,7 +222,7 @@ Public Sub New()
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
 
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         gfxobj1.Clear(Color.Transparent)
 

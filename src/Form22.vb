@@ -123,7 +123,7 @@ Public Class Form22
         ' Field initializers run before this body, so strAppDir is already set. bg2.gif must sit
         ' in the executable's folder, because the Bitmap constructor throws if the file is
         ' missing.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -248,7 +248,7 @@ Public Class Form22
         fireworks_yfactor5 = 5
         ' Painting the stretched background over the whole client area wipes the trail and any
         ' fireworks drawn on screen, since the form keeps no copy of them.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
         capturedDots = 0

@@ -114,7 +114,7 @@ Public Class Form23
     Sub New()
         ' The image is loaded before InitializeComponent. If bg2.gif is missing the Bitmap
         ' constructor throws and the form is never built.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -224,7 +224,7 @@ Public Class Form23
         fireworks_yfactor5 = 5
         ' The trail was drawn straight onto the screen, so erasing it means clearing and
         ' repainting the background. bg2.gif is read from disk again on every wrong move.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
 

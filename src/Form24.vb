@@ -155,7 +155,7 @@ Public Class Form24
         ' from it. The background is loaded before InitializeComponent, because OnPaint needs it
         ' from the first paint.
         strAppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -290,7 +290,7 @@ Public Class Form24
 
         ' Erases the pen trail and the fireworks by reloading the background and drawing it over
         ' the whole client area.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
 

@@ -149,7 +149,7 @@ Public Class Form25
 
         ' Loaded here so it exists before the first paint. If bg2.gif is absent, the Bitmap
         ' constructor throws and the form is never built.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         ' Required for Windows Form Designer support 
         InitializeComponent()
@@ -271,7 +271,7 @@ Public Class Form25
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
         ' The background is read from disk again on every reset.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' The trail is cleared before the background is redrawn. In the other order the background
         ' would be wiped as well.
         gfxobj1.Clear(Color.Transparent)

@@ -135,7 +135,7 @@ Public Class Form26
 
         ' Loaded before InitializeComponent because OnPaint uses it, and OnPaint may run as soon
         ' as the form is shown.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -252,7 +252,7 @@ Public Class Form26
 
         ' The trail was drawn straight onto the form surface, so redrawing the full background
         ' over the client area is what erases it.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, _
                New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), _

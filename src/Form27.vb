@@ -101,7 +101,7 @@ Public Class Form27
         ' files played later. If bg2.gif is missing, New Bitmap fails and the form cannot be
         ' built.
         strAppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualifiedName)
-        bgImage = New Bitmap(strAppDir + "\bg2.gif")
+        bgImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -254,7 +254,7 @@ Public Class Form27
 
         ' The trail is drawn straight onto the window and is not stored anywhere, so it is erased
         ' by painting the background over it. The image is read from disk again on every call.
-        bgImage = New Bitmap(strAppDir + "\bg2.gif")
+        bgImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(System.Drawing.Color.Transparent)
         gfxobj7.DrawImage(bgImage, Me.ClientRectangle, _
         New Rectangle(0, 0, bgImage.Width, _

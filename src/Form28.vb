@@ -118,7 +118,7 @@ Public Class Form28
     Sub New()
         ' The background loads before InitializeComponent, so OnPaint always has an image. A
         ' missing bg2.gif throws here, in the constructor.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
@@ -252,7 +252,7 @@ Public Class Form28
         fireworks_yfactor5 = 5
         ' The bitmap is reloaded from disk on every wrong move, so bg2.gif must still be in the
         ' application directory at that point.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         ' The trails exist only on screen and are not stored anywhere, so painting the background
         ' over them is what erases them.

@@ -13,7 +13,7 @@ Public Class Form29
         MyBase.New()
         ' Field initializers run right after MyBase.New(), so strAppDir is already set here. The
         ' bitmap is loaded so that OnPaint has an image by the time the form first paints.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -291,7 +291,7 @@ Public Class Form29
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
 
-  backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+  backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         gfxobj1.Clear(Color.Transparent)
 

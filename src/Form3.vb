@@ -66,7 +66,7 @@ Public Class Form3
         MyBase.New()
         ' strAppDir is already set here, because field initializers run after MyBase.New and
         ' before the rest of the constructor.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif") 'Background image
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif")) 'Background image
 
         InitializeComponent()
     End Sub
@@ -162,7 +162,7 @@ Public Class Form3
 
         ' The background is reloaded and drawn over the whole client area to erase the trail from
         ' the failed attempt.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(Me.backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, Me.backgroundImage.Width, Me.backgroundImage.Height), GraphicsUnit.Pixel)
 

@@ -125,7 +125,7 @@ Public Class Form30
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
 
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' All the Graphics objects were made from this form by CreateGraphics, so they draw on the
         ' same window surface. Clearing through gfxobj1 and then drawing the background through
         ' gfxobj7 wipes the trail left by every one of them.
@@ -540,7 +540,7 @@ Public Class Form30
     ''' <summary>
     ''' WrongOrder reloads this from the same file.
     ''' </summary>
-    Private backgroundImage As Image = New Bitmap(strAppDir + "\bg2.gif")
+    Private backgroundImage As Image = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
     Private pencolor1 As New Pen(Color.Azure)
     Private pencolor2 As New Pen(Color.Aquamarine)
     Private pencolor3 As New Pen(Color.BlueViolet)

@@ -161,7 +161,7 @@ Public Class Form31
         ' The background must exist before the first paint, because OnPaint draws it
         ' unconditionally. A missing bg2.gif in the application directory makes the Bitmap
         ' constructor throw, and the form is not built.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 #End Region
@@ -297,7 +297,7 @@ Public Class Form31
 
         ' The background is drawn over the whole client area to wipe the stylus trail. The trail
         ' is drawn straight to the screen and kept nowhere else.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
 

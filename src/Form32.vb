@@ -179,7 +179,7 @@ Public Class Form32
     Public Sub New()
         ' backgroundImage must be loaded before the form can paint, since OnPaint draws it without
         ' checking for Nothing. If bg2.gif is missing from strAppDir, the form cannot be created.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
 
     End Sub
@@ -309,7 +309,7 @@ Public Class Form32
         ' The background is drawn again over the whole form to wipe out the trail and firework
         ' rectangles. They were painted straight on the form through CreateGraphics and are not
         ' part of any control.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         Me.gfxobj1.Clear(Color.Transparent)
 
         With gfxobj7

@@ -152,7 +152,7 @@ Public Class Form33
         strAppDir = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualifiedName())
         ' Loaded before InitializeComponent so OnPaint always has an image. If bg2.gif is missing,
         ' the form cannot be constructed.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -284,7 +284,7 @@ Public Class Form33
 
         ' Reloads the background from disk each time. bg2.gif must still be in the application
         ' folder or this throws.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' The trail is drawn straight onto the form. Clearing and then painting the background
         ' over the whole client area is what erases it.
         gfxobj1.Clear(System.Drawing.Color.Transparent)

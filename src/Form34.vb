@@ -135,7 +135,7 @@ Public Class Form34
         strAppDir = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly().GetModules()(0).FullyQualifiedName)
         ' Loaded before InitializeComponent because OnPaint draws it, and OnPaint can run as soon
         ' as the form appears.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
@@ -261,7 +261,7 @@ Public Class Form34
 
         ' The whole background is redrawn over the client area to wipe the trail. Strokes drawn
         ' through CreateGraphics are not kept, so nothing else removes them.
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
 

@@ -143,7 +143,7 @@ Public Class Form36
         strAppDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
         ' Loaded before InitializeComponent so that OnPaint has an image from the first paint. A
         ' missing bg2.gif makes the constructor throw.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         'Add any initialization after the InitializeComponent() call.
@@ -264,7 +264,7 @@ Public Class Form36
         fireworks_yfactor4 = 5
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         ' Drawing the background through gfxobj7 covers the trail that MouseMove drew straight
         ' onto the screen.

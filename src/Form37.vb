@@ -165,7 +165,7 @@ Public Class Form37
     ''' A missing bg2.gif throws here.
     ''' </summary>
     Public Sub New()
-        bgImage = New Bitmap(strAppDir + "\bg2.gif")
+        bgImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -294,7 +294,7 @@ Public Class Form37
         ' Strokes are drawn straight onto the form through CreateGraphics and are stored nowhere.
         ' Clearing the surface and redrawing the background is the only way to remove them. The
         ' background is reloaded from bg2.gif in the application folder.
-        bgImage = New Bitmap(strAppDir + "\bg2.gif")
+        bgImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(bgImage, Me.ClientRectangle, _
         New Rectangle(0, 0, bgImage.Width, bgImage.Height), _

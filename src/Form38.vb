@@ -150,7 +150,7 @@ Public Class Form38
     ''' the file is missing, the Bitmap constructor throws and the form is never built.
     ''' </summary>
     Public Sub New()
-        backgroundImage = New Bitmap((strAppDir + "\bg2.gif"))
+        backgroundImage = New Bitmap((IO.Path.Combine(strAppDir, "bg2.gif")))
         InitializeComponent()
     End Sub
     ''' <summary>
@@ -267,7 +267,7 @@ Public Class Form38
         fireworks_yfactor5 = 5
         ' The trail was drawn straight to the screen and is not stored anywhere. It is erased by
         ' drawing the background over the whole client area again.
-        backgroundImage = New Bitmap((strAppDir + "\bg2.gif"))
+        backgroundImage = New Bitmap((IO.Path.Combine(strAppDir, "bg2.gif")))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
         capturedDots = 0

@@ -228,7 +228,7 @@ Public Class Form39
 
         ' If bg2.gif is missing from that directory, the Bitmap constructor throws and the form is
         ' never built. The load happens before InitializeComponent.
-        bgImage = New Bitmap(strAppDir & "\bg2.gif")
+        bgImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         'required by .net compact framework windows form creator
         InitializeComponent()
@@ -392,7 +392,7 @@ Public Class Form39
         Me.fireworks_xfactor5 = 5
         Me.fireworks_yfactor5 = 5
 
-        Me.bgImage = New System.Drawing.Bitmap(Me.strAppDir & "\bg2.gif")
+        Me.bgImage = New System.Drawing.Bitmap(IO.Path.Combine(Me.strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         ' Drawing the freshly loaded background over the full client area erases the stylus trail
         ' and any fireworks. This has to come after the Clear call, because the image covers

@@ -109,7 +109,7 @@ Public Class Form4
               Reflection.Assembly.GetExecutingAssembly().GetModules()(0).FullyQualifiedName)
         ' Loaded before InitializeComponent because OnPaint needs it as soon as the form can
         ' paint.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -218,7 +218,7 @@ Public Class Form4
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
 
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' Trails drawn through CreateGraphics are not kept by the form. Clearing and redrawing the
         ' background removes them at once instead of waiting for a repaint.
         gfxobj1.Clear(Color.Transparent)

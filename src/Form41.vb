@@ -143,7 +143,7 @@ Public Class Form41
     ''' beside the executable, or the Bitmap constructor throws before any control exists.
     ''' </summary>
     Public Sub New()
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -264,7 +264,7 @@ Public Class Form41
         fireworks_yfactor5 = 5
         ' Reloading the background and drawing it over the form erases the stylus trail and
         ' fireworks. The dots then start from a clean screen.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
         ' All capture state goes back to the start. Box 1 becomes the only valid target.

@@ -164,7 +164,7 @@ Public Class Form42
     ''' The background must be loaded before the first OnPaint, which draws it unconditionally.
     ''' </summary>
     Sub New()
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -307,7 +307,7 @@ Public Class Form42
         fireworks_yfactor5 = 5
 
         ' clear fw surface also:
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         ' Clearing comes first and the background is drawn over it next, so the screen ends up
         ' showing the plain background rather than the clear colour.

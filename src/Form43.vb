@@ -144,7 +144,7 @@ Public Class Form43
         ' The background is loaded before InitializeComponent because OnPaint needs it as soon as
         ' the form first paints. The file is read from the folder that holds the executable
         ' module.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -277,7 +277,7 @@ Public Class Form43
         fireworks_yfactor4 = 5
         fireworks_xfactor5 = 5
         fireworks_yfactor5 = 5
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         ' All the gfxobj and fireworks Graphics come from CreateGraphics on this form. They draw
         ' on the same surface, so clearing through gfxobj1 wipes every trail and effect, and
         ' gfxobj7 then paints the background back.

@@ -154,7 +154,7 @@ Public Class Form44
     Public Sub New()
         ' Loaded before InitializeComponent so that OnPaint never finds it Nothing. New Bitmap
         ' throws if the file is missing, and the form then fails to construct.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -273,7 +273,7 @@ Public Class Form44
         Me.fireworks_yfactor4 = 5
         Me.fireworks_xfactor5 = 5
         Me.fireworks_yfactor5 = 5
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
         gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
         ' capturedDots and the dotNstatus flags are cleared together. The capture checks require

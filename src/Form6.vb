@@ -105,7 +105,7 @@ Public Class Form6
     ''' The image is loaded when the form is constructed, so bg2.gif must sit beside the program for
     ''' the form to open.
     ''' </summary>
-    Dim backgroundImage As Image = New Bitmap(strAppDir + "\bg2.gif") ' initiate and assign image loader for variable containing bg image element
+    Dim backgroundImage As Image = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif")) ' initiate and assign image loader for variable containing bg image element
 
     ''' <summary>
     ''' Only the background is painted here, stretched over the whole client area. The stylus trail
@@ -266,7 +266,7 @@ Public Class Form6
 
 
         ' RELOAD BACKGROUND IMAGE AND REDRAW IT OVER THE DRAWING
-        backgroundImage = New Bitmap(strAppDir + "\bg2.gif") ' assign background image loader for background image object variable
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif")) ' assign background image loader for background image object variable
 
         ' Clearing the surface and then drawing the freshly loaded background over the client area
         ' removes the trail, the same way OnPaint draws the background.

@@ -115,7 +115,7 @@ Public Class Form7
     Sub New()
         ' The background is loaded before InitializeComponent, so OnPaint has an image for the
         ' first paint. A missing bg2.gif throws from the constructor.
-        backgroundImage = New System.Drawing.Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New System.Drawing.Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         InitializeComponent()
     End Sub
 
@@ -257,7 +257,7 @@ Public Class Form7
 
         ' The background is reloaded and drawn straight to the screen to wipe the trail. This
         ' happens without waiting for a paint message.
-        backgroundImage = New System.Drawing.Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New System.Drawing.Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         gfxobj1.Clear(Color.Transparent)
 

@@ -101,7 +101,7 @@ Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
         ' The image is loaded from the folder of the running module. If bg2.gif is missing there,
         ' the constructor throws before the form is created.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
 
         '
         ' This call is required by the Windows Form Designer.
@@ -223,7 +223,7 @@ Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
 
         ' The background is reloaded and drawn through gfxobj7 because the trail lines are painted
         ' straight onto the form and are not kept anywhere else.
-        backgroundImage = New Bitmap(strAppDir & "\bg2.gif")
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
         gfxobj1.Clear(Color.Transparent)
 
         gfxobj7.DrawImage( _

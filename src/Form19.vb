@@ -1,0 +1,1267 @@
+Public Class Form19
+
+    Dim loosingLife As Integer = 1
+
+    Dim seconds1 As Integer = 0
+    Dim milliseconds1 As Integer = 0
+    Dim minutes1 As Integer = 0
+    Dim gameover As Integer = 0
+
+    Dim pencolor1 As Pen = New Pen(Color.Azure)
+    Dim pencolor2 As Pen = New Pen(Color.Aquamarine)
+    Dim pencolor3 As Pen = New Pen(Color.BlueViolet)
+    Dim pencolor4 As Pen = New Pen(Color.Plum)
+    Dim pencolor5 As Pen = New Pen(Color.DarkCyan)
+    Dim pencolor6 As Pen = New Pen(Color.OrangeRed)
+
+    Dim thiscolor As Pen
+    Dim thiscolor2 As Pen
+    Dim counter As Integer = 0
+    Dim gfxobj1, gfxobj2, gfxobj3, gfxobj4, gfxobj5, gfxobj6 As Graphics
+    Dim backgroundImage As Image
+    Dim gfxobj7 As Graphics
+    Dim fireowrks_gfx1, fireowrks_gfx2, fireowrks_gfx3, fireowrks_gfx4, fireowrks_gfx5 As Graphics
+    Dim close_gfx As Graphics
+
+    Dim fireworks_xfactor As Integer = 5
+    Dim fireworks_yfactor As Integer = 5
+    Dim fireworks_xfactor2 As Integer = 5
+    Dim fireworks_yfactor2 As Integer = 5
+    Dim fireworks_xfactor3 As Integer = 5
+    Dim fireworks_yfactor3 As Integer = 5
+    Dim fireworks_xfactor4 As Integer = 5
+    Dim fireworks_yfactor4 As Integer = 5
+    Dim fireworks_xfactor5 As Integer = 5
+    Dim fireworks_yfactor5 As Integer = 5
+
+    Dim fwcounter As Integer = 0
+    Dim fwcounter2 As Integer = 0
+    Dim fwcounter3 As Integer = 0
+    Dim fwcounter4 As Integer = 0
+    Dim fwcounter5 As Integer = 0
+
+    Dim xloc As Integer
+    Dim yloc As Integer
+    Dim totaldots As Integer = 15
+    Dim capturedDots As Integer = 0
+    Dim dot1status As Integer = 0
+    Dim dot2status As Integer = 0
+    Dim dot3status As Integer = 0
+    Dim dot4status As Integer = 0
+    Dim dot5status As Integer = 0
+    Dim dot6status As Integer = 0
+    Dim dot7status As Integer = 0
+    Dim dot8status As Integer = 0
+    Dim dot9status As Integer = 0
+    Dim dot10status As Integer = 0
+    Dim dot11status As Integer = 0
+    Dim dot12status As Integer = 0
+    Dim dot13status As Integer = 0
+    Dim dot14status As Integer = 0
+    Dim dot15status As Integer = 0
+    Dim seconds As Integer = 0
+    Dim milliseconds As Integer = 0
+    Dim levelDone As Integer = 0
+
+    Dim box1_randomX As Integer
+    Dim box1_randomY As Integer
+    Dim box2_randomX As Integer
+    Dim box2_randomY As Integer
+    Dim box3_randomX As Integer
+    Dim box3_randomY As Integer
+    Dim box4_randomX As Integer
+    Dim box4_randomY As Integer
+    Dim box5_randomX As Integer
+    Dim box5_randomY As Integer
+    Dim box6_randomX As Integer
+    Dim box6_randomY As Integer
+    Dim box7_randomX As Integer
+    Dim box7_randomY As Integer
+    Dim box8_randomX As Integer
+    Dim box8_randomY As Integer
+    Dim box9_randomX As Integer
+    Dim box9_randomY As Integer
+    Dim box10_randomX As Integer
+    Dim box10_randomY As Integer
+    Dim box11_randomX As Integer
+    Dim box11_randomY As Integer
+    Dim box12_randomX As Integer
+    Dim box12_randomY As Integer
+    Dim box13_randomX As Integer
+    Dim box13_randomY As Integer
+    Dim box14_randomX As Integer
+    Dim box14_randomY As Integer
+    Dim box15_randomX As Integer
+    Dim box15_randomY As Integer
+    Dim curtainX As Integer
+    Dim curtainY As Integer
+    Dim curtainCounter As Integer = 0
+    Dim showArrow As Integer = 0
+    Dim mouseon As Integer = 1
+    Dim strAppDir As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
+
+    Public Sub New()
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
+
+        e.Graphics.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
+
+    End Sub
+
+    Private Sub Form19_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        updateLives()
+
+        If CTD_Options.soundState = 1 Then
+
+            Dim mySounds As New Sound(strAppDir + "\looper_er_bright_delay_e_140bpm_0.wav")
+            mySounds.Play()
+            soundOFFPictureBox.Visible = True
+            soundOn_PictureBox.Visible = True
+
+        End If
+
+        home.hideOpenForms()
+
+        gfxobj1 = Me.CreateGraphics
+        gfxobj2 = Me.CreateGraphics
+        gfxobj3 = Me.CreateGraphics
+        gfxobj4 = Me.CreateGraphics
+        gfxobj5 = Me.CreateGraphics
+        gfxobj6 = Me.CreateGraphics
+        gfxobj7 = Me.CreateGraphics
+        fireowrks_gfx1 = Me.CreateGraphics
+        fireowrks_gfx2 = Me.CreateGraphics
+        fireowrks_gfx3 = Me.CreateGraphics
+        fireowrks_gfx4 = Me.CreateGraphics
+        fireowrks_gfx5 = Me.CreateGraphics
+        close_gfx = Me.CreateGraphics
+
+        placeArrow()
+
+        color_Timer.Enabled = True
+
+        crash_Timer.Enabled = True
+        Display_Timer.Enabled = True
+        enemy1_Timer.Enabled = True
+        enemy2_Timer.Enabled = True
+        LevelTimer.Enabled = True
+    End Sub
+
+    Private Sub Form19_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+
+        xloc = e.X
+        yloc = e.Y
+
+        If mouseon = 1 Then
+
+            If thiscolor Is Nothing Then
+                pickcolor()
+            End If
+
+            gfxobj1.DrawRectangle(thiscolor, xloc + 1, yloc, 3, 3)
+            gfxobj2.DrawEllipse(thiscolor, xloc + 2, yloc + 2, 3, 3)
+            gfxobj3.DrawRectangle(thiscolor, xloc + 3, yloc, 3, 3)
+            gfxobj4.DrawRectangle(thiscolor, xloc, yloc + 1, 3, 3)
+            gfxobj5.DrawEllipse(thiscolor, xloc, yloc + 2, 3, 3)
+            gfxobj6.DrawRectangle(thiscolor, xloc - 1, yloc + 1, 3, 3)
+        End If
+
+    End Sub
+    Private Sub Form19_MouseMove2(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+
+        If levelDone <> 1 Then
+            WrongOrder()
+        End If
+
+    End Sub
+    Sub WrongOrder()
+
+        If loosingLife = 1 Then
+            CTD_Options.lives = CTD_Options.lives - 1
+            updateLives()
+            loosingLife = 0
+        End If
+        placeArrow()
+        fireworks_Timer.Enabled = False
+        fireworks_Timer2.Enabled = False
+        fireworks_Timer3.Enabled = False
+        fireworks_Timer4.Enabled = False
+        fireworks_Timer5.Enabled = False
+        fireworks_xfactor = 5
+        fireworks_yfactor = 5
+        fireworks_xfactor2 = 5
+        fireworks_yfactor2 = 5
+        fireworks_xfactor3 = 5
+        fireworks_yfactor3 = 5
+        fireworks_xfactor4 = 5
+        fireworks_yfactor4 = 5
+        fireworks_xfactor5 = 5
+        fireworks_yfactor5 = 5
+        backgroundImage = New Bitmap(IO.Path.Combine(strAppDir, "bg2.gif"))
+        gfxobj1.Clear(Color.Transparent)
+        gfxobj7.DrawImage(backgroundImage, Me.ClientRectangle, New Rectangle(0, 0, backgroundImage.Width, backgroundImage.Height), GraphicsUnit.Pixel)
+        capturedDots = 0
+        dot1status = 0
+        dot2status = 0
+        dot3status = 0
+        dot4status = 0
+        dot5status = 0
+        dot6status = 0
+        dot7status = 0
+        dot8status = 0
+        dot9status = 0
+        dot10status = 0
+        dot11status = 0
+        dot12status = 0
+        dot13status = 0
+        dot14status = 0
+        dot15status = 0
+        fwcounter = 0
+        fwcounter2 = 0
+        fwcounter3 = 0
+        fwcounter4 = 0
+        fwcounter5 = 0
+
+        crash_Timer.Enabled = True
+        enemy1_Timer.Enabled = True
+        box1.Width = 24
+        box1.Height = 24
+        box2.Width = 24
+        box2.Height = 24
+        box3.Width = 24
+        box3.Height = 24
+        box4.Width = 24
+        box4.Height = 24
+        box5.Width = 24
+        box5.Height = 24
+        box6.Width = 24
+        box6.Height = 24
+        box7.Width = 24
+        box7.Height = 24
+        box8.Width = 24
+        box8.Height = 24
+        box9.Width = 24
+        box9.Height = 24
+        box10.Width = 24
+        box10.Height = 24
+        box11.Width = 24
+        box11.Height = 24
+        box12.Width = 24
+        box12.Height = 24
+        box13.Width = 24
+        box13.Height = 24
+        box14.Width = 24
+        box14.Height = 24
+        box15.Width = 24
+        box15.Height = 24
+
+    End Sub
+    Sub ScrollScreen()
+    End Sub
+
+    Public Property box1_Xpos() As Integer
+        Get
+            Return box1.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box1.Left = Value
+        End Set
+    End Property
+    Public Property box1_Ypos() As Integer
+        Get
+            Return box1.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box1.Top = Value
+        End Set
+    End Property
+    Public Property box2_Xpos() As Integer
+        Get
+            Return box2.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box2.Left = Value
+        End Set
+    End Property
+    Public Property box2_Ypos() As Integer
+        Get
+            Return box2.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box2.Top = Value
+        End Set
+    End Property
+    Public Property box3_Xpos() As Integer
+        Get
+            Return box3.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box3.Left = Value
+        End Set
+    End Property
+    Public Property box3_Ypos() As Integer
+        Get
+            Return box3.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box3.Top = Value
+        End Set
+    End Property
+    Public Property box4_Xpos() As Integer
+        Get
+            Return box4.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box4.Left = Value
+        End Set
+    End Property
+    Public Property box4_Ypos() As Integer
+        Get
+            Return box4.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box4.Top = Value
+        End Set
+    End Property
+
+    Public Property box5_Xpos() As Integer
+        Get
+            Return box5.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box5.Left = Value
+        End Set
+    End Property
+    Public Property box5_Ypos() As Integer
+        Get
+            Return box5.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box5.Top = Value
+        End Set
+    End Property
+
+    Public Property box6_Xpos() As Integer
+        Get
+            Return box6.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box6.Left = Value
+        End Set
+    End Property
+    Public Property box6_Ypos() As Integer
+        Get
+            Return box6.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box6.Top = Value
+        End Set
+    End Property
+
+    Public Property box7_Xpos() As Integer
+        Get
+            Return box7.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box7.Left = Value
+        End Set
+    End Property
+    Public Property box7_Ypos() As Integer
+        Get
+            Return box7.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box7.Top = Value
+        End Set
+    End Property
+
+    Public Property box8_Xpos() As Integer
+        Get
+            Return box8.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box8.Left = Value
+        End Set
+    End Property
+    Public Property box8_Ypos() As Integer
+        Get
+            Return box8.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box8.Top = Value
+        End Set
+    End Property
+
+    Public Property box9_Xpos() As Integer
+        Get
+            Return box9.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box9.Left = Value
+        End Set
+    End Property
+    Public Property box9_Ypos() As Integer
+        Get
+            Return box9.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box9.Top = Value
+        End Set
+    End Property
+
+    Public Property box10_Xpos() As Integer
+        Get
+            Return box10.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box10.Left = Value
+        End Set
+    End Property
+    Public Property box10_Ypos() As Integer
+        Get
+            Return box10.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box10.Top = Value
+        End Set
+    End Property
+
+    Public Property box11_Xpos() As Integer
+        Get
+            Return box11.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box11.Left = Value
+        End Set
+    End Property
+    Public Property box11_Ypos() As Integer
+        Get
+            Return box11.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box11.Top = Value
+        End Set
+    End Property
+
+    Public Property box12_Xpos() As Integer
+        Get
+            Return box12.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box12.Left = Value
+        End Set
+    End Property
+    Public Property box12_Ypos() As Integer
+        Get
+            Return box12.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box12.Top = Value
+        End Set
+    End Property
+
+    Public Property box13_Xpos() As Integer
+        Get
+            Return box13.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box13.Left = Value
+        End Set
+    End Property
+    Public Property box13_Ypos() As Integer
+        Get
+            Return box13.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box13.Top = Value
+        End Set
+    End Property
+
+    Public Property box14_Xpos() As Integer
+        Get
+            Return box14.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box14.Left = Value
+        End Set
+    End Property
+    Public Property box14_Ypos() As Integer
+        Get
+            Return box14.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box14.Top = Value
+        End Set
+    End Property
+
+    Public Property box15_Xpos() As Integer
+        Get
+            Return box15.Left
+        End Get
+        Set(ByVal Value As Integer)
+            box15.Left = Value
+        End Set
+    End Property
+    Public Property box15_Ypos() As Integer
+        Get
+            Return box15.Top
+        End Get
+        Set(ByVal Value As Integer)
+            box15.Top = Value
+        End Set
+    End Property
+
+    Public Property arrow_Xpos() As Integer
+        Get
+            Return arrow.Left
+        End Get
+        Set(ByVal Value As Integer)
+            arrow.Left = Value
+        End Set
+    End Property
+    Public Property arrow_Ypos() As Integer
+        Get
+            Return arrow.Top
+        End Get
+        Set(ByVal Value As Integer)
+
+            arrow.Top = Value
+        End Set
+    End Property
+    Private Sub color_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles color_Timer.Tick
+
+        counter = Int(Rnd() * 5)
+        pickcolor()
+        pickcolor2()
+
+    End Sub
+    Sub pickcolor()
+
+        If counter = 0 Then
+            thiscolor = New Pen(Color.OrangeRed)
+        End If
+        If counter = 1 Then
+            thiscolor = New Pen(Color.Tomato)
+        End If
+        If counter = 2 Then
+            thiscolor = New Pen(Color.Plum)
+        End If
+        If counter = 3 Then
+            thiscolor = New Pen(Color.LightSkyBlue)
+        End If
+        If counter = 4 Then
+            thiscolor = New Pen(Color.Aqua)
+        End If
+        If counter = 5 Then
+            thiscolor = New Pen(Color.Yellow)
+        End If
+
+    End Sub
+    Sub pickcolor2()
+
+        If counter = 0 Then
+            thiscolor2 = New Pen(Color.CornflowerBlue)
+        End If
+        If counter = 1 Then
+            thiscolor2 = New Pen(Color.SeaGreen)
+        End If
+        If counter = 2 Then
+            thiscolor2 = New Pen(Color.AntiqueWhite)
+        End If
+        If counter = 3 Then
+            thiscolor2 = New Pen(Color.PapayaWhip)
+        End If
+        If counter = 4 Then
+            thiscolor2 = New Pen(Color.AntiqueWhite)
+        End If
+        If counter = 5 Then
+            thiscolor2 = New Pen(Color.Orchid)
+        End If
+
+    End Sub
+
+    Private Sub crash_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles crash_Timer.Tick
+
+        If xloc > box1_Xpos And xloc < box1_Xpos + box1.Width Then
+            If yloc < box1_Ypos + box1.Height And yloc > box1_Ypos Then
+                If capturedDots = 0 Then
+                    box1.Width = box1.Width * 1.2
+                    box1.Height = box1.Height * 1.2
+                    capturedDots = 1
+                    dot1status = 1
+                    arrow_Xpos = box2_Xpos - arrow.Width
+                    arrow_Ypos = box2_Ypos
+                    loosingLife = 1
+                    continueGame()
+                End If
+            End If
+        End If
+        If xloc > box2_Xpos And xloc < box2_Xpos + box2.Width Then
+            If yloc < box2_Ypos + box2.Height And yloc > box2_Ypos Then
+                If capturedDots = 1 And dot1status = 1 Then
+                    box2.Width = box2.Width * 1.2
+                    box2.Height = box2.Height * 1.2
+                    capturedDots = 2
+                    dot2status = 1
+                    arrow_Xpos = box3_Xpos - arrow.Width
+                    arrow_Ypos = box3_Ypos
+                    continueGame()
+                ElseIf capturedDots < 1 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+
+        If xloc > box3_Xpos And xloc < box3_Xpos + box3.Width Then
+            If yloc < box3_Ypos + box3.Height And yloc > box3_Ypos Then
+                If capturedDots = 2 And dot1status = 1 And dot2status = 1 Then
+                    box3.Width = box3.Width * 1.2
+                    box3.Height = box3.Height * 1.2
+                    capturedDots = 3
+                    dot3status = 1
+                    arrow_Xpos = box4_Xpos - arrow.Width
+                    arrow_Ypos = box4_Ypos
+                    continueGame()
+                ElseIf capturedDots < 2 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+        If xloc > box4_Xpos And xloc < box4_Xpos + box4.Width Then
+            If yloc < box4_Ypos + box4.Height And yloc > box4_Ypos Then
+                If capturedDots = 3 And dot1status = 1 And dot2status = 1 And dot3status = 1 Then
+                    box4.Width = box4.Width * 1.2
+                    box4.Height = box4.Height * 1.2
+                    capturedDots = 4
+                    dot4status = 1
+                    arrow_Xpos = box5_Xpos - arrow.Width
+                    arrow_Ypos = box5_Ypos
+                    continueGame()
+
+                ElseIf capturedDots < 3 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+
+        If xloc > box5_Xpos And xloc < box5_Xpos + box5.Width Then
+            If yloc < box5_Ypos + box5.Height And yloc > box5_Ypos Then
+                If capturedDots = 4 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 Then
+                    box5.Width = box5.Width * 1.2
+                    box5.Height = box5.Height * 1.2
+                    capturedDots = 5
+                    dot5status = 1
+                    arrow_Xpos = box6_Xpos - arrow.Width
+                    arrow_Ypos = box6_Ypos
+                    continueGame()
+                ElseIf capturedDots < 4 Then
+
+                    WrongOrder()
+                End If
+            End If
+        End If
+        If xloc > box6_Xpos And xloc < box6_Xpos + box6.Width Then
+            If yloc < box6_Ypos + box6.Height And yloc > box6_Ypos Then
+                If capturedDots = 5 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 Then
+                    box6.Width = box6.Width * 1.2
+                    box6.Height = box6.Height * 1.2
+                    capturedDots = 6
+                    dot6status = 1
+                    arrow_Xpos = box7_Xpos - arrow.Width
+                    arrow_Ypos = box7_Ypos
+                    continueGame()
+                ElseIf capturedDots < 5 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+
+        If xloc > box7_Xpos And xloc < box7_Xpos + box7.Width Then
+            If yloc < box7_Ypos + box7.Height And yloc > box7_Ypos Then
+                If capturedDots = 6 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 Then
+                    box7.Width = box7.Width * 1.2
+                    box7.Height = box7.Height * 1.2
+                    capturedDots = 7
+                    dot7status = 1
+                    arrow_Xpos = box8_Xpos - arrow.Width
+                    arrow_Ypos = box8_Ypos
+                    continueGame()
+                ElseIf capturedDots < 6 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+        If xloc > box8_Xpos And xloc < box8_Xpos + box8.Width Then
+            If yloc < box8_Ypos + box8.Height And yloc > box8_Ypos Then
+                If capturedDots = 7 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 Then
+                    box8.Width = box8.Width * 1.2
+                    box8.Height = box8.Height * 1.2
+                    capturedDots = 8
+                    dot8status = 1
+                    arrow_Xpos = box9_Xpos - arrow.Width
+                    arrow_Ypos = box9_Ypos
+                    continueGame()
+                ElseIf capturedDots < 7 Then
+                    WrongOrder()
+                End If
+            End If
+        End If
+        If xloc > box9_Xpos And xloc < box9_Xpos + box9.Width Then
+            If yloc < box9_Ypos + box9.Height And yloc > box9_Ypos Then
+                If capturedDots = 8 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 Then
+                    box9.Width = box9.Width * 1.2
+                    box9.Height = box9.Height * 1.2
+                    capturedDots = 9
+                    dot9status = 1
+                    arrow_Xpos = box10_Xpos - arrow.Width
+                    arrow_Ypos = box10_Ypos
+                Else
+                    If capturedDots < 8 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+
+        If xloc > box10_Xpos And xloc < box10_Xpos + box10.Width Then
+            If yloc < box10_Ypos + box10.Height And yloc > box10_Ypos Then
+                If capturedDots = 9 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 Then
+                    box10.Width = box10.Width * 1.2
+                    box10.Height = box10.Height * 1.2
+                    capturedDots = 10
+                    dot10status = 1
+                    arrow_Xpos = box11_Xpos - arrow.Width
+                    arrow_Ypos = box11_Ypos
+                Else
+                    If capturedDots < 9 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+        If xloc > box11_Xpos And xloc < box11_Xpos + box11.Width Then
+            If yloc < box11_Ypos + box11.Height And yloc > box11_Ypos Then
+                If capturedDots = 10 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 Then
+                    box11.Width = box11.Width * 1.2
+                    box11.Height = box11.Height * 1.2
+                    capturedDots = 11
+                    dot11status = 1
+                    arrow_Xpos = box12_Xpos - arrow.Width
+                    arrow_Ypos = box12_Ypos
+                    continueGame()
+                Else
+                    If capturedDots < 10 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+        If xloc > box12_Xpos And xloc < box12_Xpos + box12.Width Then
+            If yloc < box12_Ypos + box12.Height And yloc > box12_Ypos Then
+                If capturedDots = 11 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 Then
+                    box12.Width = box12.Width * 1.2
+                    box12.Height = box12.Height * 1.2
+                    capturedDots = 12
+                    dot12status = 1
+                    arrow_Xpos = box13_Xpos - arrow.Width
+                    arrow_Ypos = box13_Ypos
+                    continueGame()
+                Else
+                    If capturedDots < 11 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+        If xloc > box13_Xpos And xloc < box13_Xpos + box13.Width Then
+            If yloc < box13_Ypos + box13.Height And yloc > box13_Ypos Then
+                If capturedDots = 12 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 Then
+                    box13.Width = box13.Width * 1.2
+                    box13.Height = box13.Height * 1.2
+                    capturedDots = 13
+                    dot13status = 1
+                    arrow.Visible = False
+                    showArrow = 1
+                Else
+                    If capturedDots < 12 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+        If xloc > box14_Xpos And xloc < box14_Xpos + box14.Width Then
+            If yloc < box14_Ypos + box14.Height And yloc > box14_Ypos Then
+                If capturedDots = 13 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 Then
+                    box14.Width = box14.Width * 1.2
+                    box14.Height = box14.Height * 1.2
+                    capturedDots = 14
+                    dot14status = 1
+                    enemy1_Timer.Enabled = False
+                    arrow.Visible = False
+                    showArrow = 2
+                Else
+                    If capturedDots < 13 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+        If xloc > box15_Xpos And xloc < box15_Xpos + box15.Width Then
+            If yloc < box15_Ypos + box15.Height And yloc > box15_Ypos Then
+                If capturedDots = 14 And dot1status = 1 And dot2status = 1 And dot3status = 1 And dot4status = 1 And dot5status = 1 And dot6status = 1 And dot7status = 1 And dot8status = 1 And dot9status = 1 And dot10status = 1 And dot11status = 1 And dot12status = 1 And dot13status = 1 And dot14status = 1 Then
+                    box15.Width = box15.Width * 1.2
+                    box15.Height = box15.Height * 1.2
+                    capturedDots = 15
+                    dot15status = 1
+                    enemy2_Timer.Enabled = False
+                    endLevel()
+                Else
+                    If capturedDots < 14 Then
+                        WrongOrder()
+                    End If
+                End If
+            End If
+        End If
+
+    End Sub
+
+    Sub dot1fx()
+        fireowrks_gfx1.DrawRectangle(thiscolor2, box1_Xpos, box1_Ypos, fireworks_xfactor, fireworks_yfactor)
+    End Sub
+    Sub dot2fx()
+        fireowrks_gfx2.DrawRectangle(thiscolor2, box2_Xpos, box2_Ypos, fireworks_xfactor2, fireworks_yfactor2)
+    End Sub
+    Sub dot3fx()
+        fireowrks_gfx3.DrawRectangle(thiscolor2, box3_Xpos, box3_Ypos, fireworks_xfactor3, fireworks_yfactor3)
+    End Sub
+    Sub dot4fx()
+        fireowrks_gfx4.DrawRectangle(thiscolor2, box4_Xpos, box4_Ypos, fireworks_xfactor4, fireworks_yfactor4)
+    End Sub
+    Sub dot5fx()
+        fireowrks_gfx5.DrawRectangle(thiscolor2, box5_Xpos, box5_Ypos, fireworks_xfactor5, fireworks_yfactor5)
+    End Sub
+
+    Sub endLevel()
+        levelDone = 1
+        If gameover = 0 Then
+
+            Display_Timer.Enabled = False
+            crash_Timer.Enabled = False
+            close_curtain_Timer.Enabled = True
+        End If
+    End Sub
+
+    Sub continueGame()
+        crash_Timer.Enabled = True
+    End Sub
+    Private Sub fireworks_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer.Tick
+
+        fwcounter = fwcounter + 1
+        If fwcounter < 50 Then
+            fireworks_xfactor = fireworks_xfactor + 3
+            fireworks_yfactor = fireworks_yfactor + 1.3
+            dot1fx()
+        End If
+        If fwcounter > 50 Then
+            fireworks_Timer.Enabled = False
+        End If
+    End Sub
+    Private Sub fireworks_Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer2.Tick
+        fwcounter2 = fwcounter2 + 1
+        If fwcounter2 < 50 Then
+            fireworks_xfactor2 = fireworks_xfactor2 + 3
+            fireworks_yfactor2 = fireworks_yfactor2 + 1.3
+            dot2fx()
+        End If
+        If fwcounter2 > 50 Then
+            fireworks_Timer2.Enabled = False
+        End If
+    End Sub
+    Private Sub fireworks_Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer3.Tick
+        fwcounter3 = fwcounter3 + 1
+        If fwcounter3 < 50 Then
+            fireworks_xfactor3 = fireworks_xfactor3 + 3
+            fireworks_yfactor3 = fireworks_yfactor3 + 1.3
+            dot3fx()
+        End If
+        If fwcounter3 > 50 Then
+            fireworks_Timer3.Enabled = False
+        End If
+    End Sub
+    Private Sub fireworks_Timer4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer4.Tick
+        fwcounter4 = fwcounter4 + 1
+        If fwcounter4 < 50 Then
+            fireworks_xfactor4 = fireworks_xfactor4 + 3
+            fireworks_yfactor4 = fireworks_yfactor4 + 1.3
+            dot4fx()
+        End If
+        If fwcounter4 > 50 Then
+            fireworks_Timer4.Enabled = False
+        End If
+    End Sub
+    Private Sub fireworks_Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fireworks_Timer5.Tick
+        fwcounter5 = fwcounter5 + 1
+        If fwcounter5 < 50 Then
+            fireworks_xfactor5 = fireworks_xfactor5 + 3
+            fireworks_yfactor5 = fireworks_yfactor5 + 1.3
+            dot5fx()
+        End If
+        If fwcounter5 > 50 Then
+            fireworks_Timer5.Enabled = False
+        End If
+    End Sub
+
+    Private Sub Display_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Display_Timer.Tick
+
+        Form1.milliseconds = Form1.milliseconds + 1
+
+        If Form1.milliseconds = 10 Then
+            Form1.seconds = Form1.seconds + 1
+            Form1.milliseconds = 0
+        End If
+        If Form1.seconds = 60 Then
+            Form1.minutes = Form1.minutes + 1
+            Form1.seconds = 0
+        End If
+        minutes_Label.Text = Form1.minutes
+        millisec_Label.Text = Form1.milliseconds
+        sec_Label.Text = Form1.seconds
+
+    End Sub
+    Sub placeArrow()
+        showArrow = 0
+
+        If CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box1_Xpos - arrow.Width
+            arrow_Ypos = box1_Ypos
+        End If
+
+    End Sub
+
+    Sub placeDots()
+
+        Dim rnd As New Random(DateTime.Now.Ticks And Integer.MaxValue)
+
+        box1_randomX = rnd.Next(206, 211)
+        box1_randomY = rnd.Next(230, 235)
+        box2_randomX = rnd.Next(159, 164)
+        box2_randomY = rnd.Next(231, 236)
+        box3_randomX = rnd.Next(116, 121)
+        box3_randomY = rnd.Next(232, 237)
+        box4_randomX = rnd.Next(72, 77)
+        box4_randomY = rnd.Next(233, 238)
+        box5_randomX = rnd.Next(28, 33)
+        box5_randomY = rnd.Next(230, 235)
+        box6_randomX = rnd.Next(28, 33)
+        box6_randomY = rnd.Next(139, 144)
+        box7_randomX = rnd.Next(69, 74)
+        box7_randomY = rnd.Next(140, 145)
+        box8_randomX = rnd.Next(118, 123)
+        box8_randomY = rnd.Next(138, 143)
+        box9_randomX = rnd.Next(163, 168)
+        box9_randomY = rnd.Next(139, 144)
+        box10_randomX = rnd.Next(206, 211)
+        box10_randomY = rnd.Next(140, 145)
+        box11_randomX = rnd.Next(208, 213)
+        box11_randomY = rnd.Next(46, 51)
+        box12_randomX = rnd.Next(163, 168)
+        box12_randomY = rnd.Next(45, 50)
+        box13_randomX = rnd.Next(118, 123)
+        box13_randomY = rnd.Next(44, 49)
+
+        box1_Xpos = box1_randomX
+        box1_Ypos = box1_randomY
+        box2_Xpos = box2_randomX
+        box2_Ypos = box2_randomY
+        box3_Xpos = box3_randomX
+        box3_Ypos = box3_randomY
+        box4_Xpos = box4_randomX
+        box4_Ypos = box4_randomY
+        box5_Xpos = box5_randomX
+        box5_Ypos = box5_randomY
+        box6_Xpos = box6_randomX
+        box6_Ypos = box6_randomY
+        box7_Xpos = box7_randomX
+        box7_Ypos = box7_randomY
+        box8_Xpos = box8_randomX
+        box8_Ypos = box8_randomY
+        box9_Xpos = box9_randomX
+        box9_Ypos = box9_randomY
+        box10_Xpos = box10_randomX
+        box10_Ypos = box10_randomY
+        box11_Xpos = box11_randomX
+        box11_Ypos = box11_randomY
+        box12_Xpos = box12_randomX
+        box12_Ypos = box12_randomY
+        box13_Xpos = box13_randomX
+        box13_Ypos = box13_randomY
+
+    End Sub
+
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        color_Timer.Enabled = False
+        crash_Timer.Enabled = False
+        Display_Timer.Enabled = False
+        close_curtain_Timer.Enabled = False
+        enemy1_Timer.Enabled = False
+        enemy2_Timer.Enabled = False
+
+        If formTracker.frmhome Is Nothing Then
+            formTracker.frmhome = New home
+        Else
+            formTracker.frmhome.Close()
+            formTracker.frmhome = New home
+        End If
+        formTracker.frmhome.Show()
+
+    End Sub
+
+    Private Sub close_curtain_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles close_curtain_Timer.Tick
+
+        LevelTimer.Enabled = False
+        Display_Timer.Enabled = False
+        level_Panel.Visible = True
+        soundOFFPictureBox.Visible = False
+        soundOn_PictureBox.Visible = False
+        box1.Visible = False
+        box2.Visible = False
+        box3.Visible = False
+        box4.Visible = False
+        box5.Visible = False
+        box6.Visible = False
+        box7.Visible = False
+        box8.Visible = False
+        box9.Visible = False
+        box10.Visible = False
+        box11.Visible = False
+        box12.Visible = False
+        box13.Visible = False
+        box14.Visible = False
+        box15.Visible = False
+        crayon1.Visible = False
+        crayon2.Visible = False
+        crayon3.Visible = False
+        crayon4.Visible = False
+        crayon5.Visible = False
+        arrow.Visible = False
+        curtainCounter = curtainCounter + 1
+        mouseon = 0
+
+        If curtainCounter > 0 And curtainCounter < 320 Then
+            sec_Label.Visible = False
+            timeLabel.Visible = False
+            millisec_Label.Visible = False
+            minutes_Label.Visible = False
+            Label2.Visible = False
+            Label1.Visible = False
+            PictureBox1.Visible = False
+            Panel1.Visible = False
+            close_gfx.DrawLine(thiscolor, curtainX, curtainY, 240, curtainY)
+            curtainY = curtainY + 1
+        End If
+        If curtainCounter > 270 Then
+            Label1.Visible = False
+
+        End If
+        If curtainCounter >= 320 Then
+            color_Timer.Enabled = False
+            close_curtain_Timer.Enabled = False
+            formTracker.frmForm20 = New Form20()
+            formTracker.frmForm20.Show()
+        End If
+
+    End Sub
+
+    Private Sub enemy1_Timer_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy1_Timer.Tick
+        If box14_Ypos >= 320 - box14.Height Then
+            CTD_Options.ymov = CTD_Options.ymov * -1
+        End If
+        If box14_Ypos <= 0 Then
+            CTD_Options.ymov = CTD_Options.ymov * -1
+        End If
+
+        If box14_Xpos >= 240 - box14.Width Then
+            CTD_Options.xmov = CTD_Options.xmov * -1
+        End If
+
+        If box14_Xpos <= 0 Then
+            CTD_Options.xmov = CTD_Options.xmov * -1
+        End If
+
+        If showArrow = 1 And CTD_Options.arrowState = 1 Then
+
+            arrow.Visible = True
+            arrow_Xpos = box14_Xpos - arrow.Width
+            arrow_Ypos = box14_Ypos
+
+        End If
+        box14_Ypos = box14_Ypos + CTD_Options.ymov
+
+        box14_Xpos = box14_Xpos + CTD_Options.xmov
+
+    End Sub
+
+    Private Sub enemy2_Timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles enemy2_Timer.Tick
+        If box15_Ypos >= 320 - box15.Height Then
+            CTD_Options.ymov2 = CTD_Options.ymov2 * -1
+        End If
+
+        If box15_Ypos <= 0 Then
+            CTD_Options.ymov2 = CTD_Options.ymov2 * -1
+        End If
+
+        If box15_Xpos >= 240 - box15.Width Then
+            CTD_Options.xmov2 = CTD_Options.xmov2 * -1
+        End If
+
+        If box15_Xpos <= 0 Then
+            CTD_Options.xmov2 = CTD_Options.xmov2 * -1
+        End If
+        box15_Ypos = box15_Ypos - CTD_Options.ymov2
+        box15_Xpos = box15_Xpos - CTD_Options.xmov2
+
+        If showArrow = 2 And CTD_Options.arrowState = 1 Then
+            arrow.Visible = True
+            arrow_Xpos = box15_Xpos - arrow.Width
+            arrow_Ypos = box15_Ypos
+        End If
+
+    End Sub
+
+    Private Sub PictureBox1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
+        Display_Timer.Enabled = False
+        LevelTimer.Enabled = False
+
+        Dim response As MsgBoxResult
+        Dim mySounds As New sound_stop(strAppDir + "\stellar_0.wav")
+        mySounds.Play()
+        response = MsgBox("Do you really want to exit this level and return to the main menu?", MsgBoxStyle.YesNoCancel, "ElroVo")
+        If response = MsgBoxResult.Yes Then
+            color_Timer.Enabled = False
+            crash_Timer.Enabled = False
+            Display_Timer.Enabled = False
+            close_curtain_Timer.Enabled = False
+            enemy1_Timer.Enabled = False
+            enemy2_Timer.Enabled = False
+
+            If formTracker.frmhome Is Nothing Then
+                formTracker.frmhome = New home
+            Else
+                formTracker.frmhome.Close()
+                formTracker.frmhome = New home
+            End If
+            formTracker.frmhome.Show()
+
+        Else
+
+            Display_Timer.Enabled = True
+            LevelTimer.Enabled = True
+            If CTD_Options.soundState = 1 Then
+
+                Dim mySounds2 As New Sound(strAppDir + "\looper_er_bright_delay_e_140bpm_0.wav")
+                mySounds2.Play()
+            End If
+        End If
+    End Sub
+
+    Sub updateLives()
+        If CTD_Options.lives = 5 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = True
+            crayon5.Visible = True
+        End If
+        If CTD_Options.lives = 4 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = True
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 3 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = True
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 2 Then
+            crayon1.Visible = True
+            crayon2.Visible = True
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 1 Then
+            crayon1.Visible = True
+            crayon2.Visible = False
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+        End If
+        If CTD_Options.lives = 0 Then
+            crayon1.Visible = False
+            crayon2.Visible = False
+            crayon3.Visible = False
+            crayon4.Visible = False
+            crayon5.Visible = False
+            crash_Timer.Enabled = False
+            Display_Timer.Enabled = False
+            enemy1_Timer.Enabled = False
+            enemy2_Timer.Enabled = False
+            try_again.Visible = True
+            gameover = 1
+
+        End If
+    End Sub
+
+    Private Sub try_again_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles try_again.Click
+
+        color_Timer.Enabled = False
+        crash_Timer.Enabled = False
+        Display_Timer.Enabled = False
+        close_curtain_Timer.Enabled = False
+        enemy1_Timer.Enabled = False
+        enemy2_Timer.Enabled = False
+
+        If formTracker.frmhome Is Nothing Then
+            formTracker.frmhome = New home
+        Else
+            formTracker.frmhome.Close()
+            formTracker.frmhome = New home
+        End If
+        formTracker.frmhome.Show()
+
+    End Sub
+
+    Private Sub LevelTimer_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LevelTimer.Tick
+        milliseconds1 = milliseconds1 + 1
+
+        If milliseconds1 = 10 Then
+            seconds1 = seconds1 + 1
+            milliseconds1 = 0
+        End If
+        If seconds1 = 60 Then
+            minutes1 = minutes1 + 1
+            seconds1 = 0
+        End If
+        minutes_Label2.Text = minutes1
+        sec_Label2.Text = seconds1
+        millisec_Label2.Text = milliseconds1
+    End Sub
+
+    Private Sub soundOn_PictureBox_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles soundOn_PictureBox.Click
+        Dim mySounds As New Sound(strAppDir + "\looper_er_bright_delay_e_140bpm_0.wav")
+        mySounds.Play()
+    End Sub
+
+    Private Sub soundOFFPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles soundOFFPictureBox.Click
+        Dim mySounds As New sound_stop(strAppDir + "\stellar_0.wav")
+        mySounds.Play()
+    End Sub
+End Class

@@ -1,0 +1,3 @@
+Public Class congrats
+    Inherits System.Windows.Forms.Form
+End Class

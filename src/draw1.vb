@@ -1,0 +1,3 @@
+Public Class draw1
+    Inherits System.Windows.Forms.Form
+End Class
