@@ -1198,7 +1198,7 @@ Public Class Form23
 
         End If
 
-        If box14_Xpos >= 240 - box12.Width Then
+        If box14_Xpos >= 240 - box14.Width Then
             CTD_Options.xmov = CTD_Options.xmov * -1
 
         End If

@@ -1266,7 +1266,7 @@ Public Class Form26
             CTD_Options.ymov = CTD_Options.ymov * -1
         End If
 
-        If box14_Xpos >= (240 - box12.Width) Then
+        If box14_Xpos >= (240 - box14.Width) Then
             CTD_Options.xmov = CTD_Options.xmov * -1
         End If
 

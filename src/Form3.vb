@@ -96,6 +96,7 @@ Public Class Form3
 
 
         close_gfx = Me.CreateGraphics()
+        placeDots()
         placeArrow() 'place arrow on box_1
 
         'Enable the timers

@@ -162,6 +162,7 @@ Public Class Form6
 
         close_gfx = Me.CreateGraphics() ' intiate graphics object close_gfx
 
+        placeDots()
         placeArrow() ' call subroutine to place arrow
 
         ' INITIALIZE TIMERS

@@ -1,6 +1,6 @@
 Imports System.Reflection
-Imports System.Threading
 Imports Timer = System.Windows.Forms.Timer
+Imports System.Threading
 
 ''' <summary>
 ''' Runs each test on one thread that owns every form, as the game's one UI thread does, and drives the forms
@@ -82,10 +82,11 @@ Module UI
         Return target.GetType().GetField(name, Any).GetValue(target)
     End Function
 
+    ''' <summary>A timer that is not running does not tick.</summary>
     Public Sub Tick(ByVal form As Object, ByVal timerName As String, Optional ByVal times As Integer = 1)
         Dim t As Timer = CType(Member(form, timerName), Timer)
         For i As Integer = 1 To times
-            GetType(Timer).GetMethod("OnTick", Any).Invoke(t, New Object() {EventArgs.Empty})
+            If t.Enabled Then GetType(Timer).GetMethod("OnTick", Any).Invoke(t, New Object() {EventArgs.Empty})
         Next
     End Sub
 
