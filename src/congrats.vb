@@ -33,10 +33,12 @@ Public Class congrats
         cmd.ExecuteNonQuery()
         conn.Close()
 
-        If formTracker.frmhigh_scores IsNot Nothing Then
+        If formTracker.frmhigh_scores Is Nothing Then
+            formTracker.frmhigh_scores = New high_scores
+        Else
             formTracker.frmhigh_scores.Close()
+            formTracker.frmhigh_scores = New high_scores
         End If
-        formTracker.frmhigh_scores = New high_scores
         formTracker.frmhigh_scores.Show()
     End Sub
 

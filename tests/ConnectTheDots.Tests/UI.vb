@@ -77,9 +77,7 @@ Module UI
     End Function
 
     Public Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, Any)
-        If p IsNot Nothing Then Return p.GetValue(target, Nothing)
-        Return target.GetType().GetField(name, Any).GetValue(target)
+        Return target.GetType().GetProperty(name, Any).GetValue(target, Nothing)
     End Function
 
     ''' <summary>A timer that is not running does not tick.</summary>
