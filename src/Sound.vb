@@ -20,6 +20,7 @@ Public Class Sound
 
     Private m_soundBytes() As Byte
     Private m_fileName As String
+    Private m_soundHandle As System.Runtime.InteropServices.GCHandle
 
     ''' <summary>
     ''' Both declarations bind to the same PlaySound entry, so either a path string or a byte buffer
@@ -47,8 +48,11 @@ Public Class Sound
             ' constructor built the object.
             If (Not m_fileName Is Nothing) Then
                 ' File playback here includes the loop flag.
-                WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_FILENAME Or Flags.SND_LOOP)
+                WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_FILENAME Or Flags.SND_LOOP Or Flags.SND_ASYNC)
             Else
+                If (Not m_soundBytes Is Nothing) AndAlso Not m_soundHandle.IsAllocated Then
+                    m_soundHandle = System.Runtime.InteropServices.GCHandle.Alloc(m_soundBytes, System.Runtime.InteropServices.GCHandleType.Pinned)
+                End If
                 WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Flags.SND_MEMORY Or Flags.SND_ASYNC)
             End If
         End If
@@ -57,7 +61,8 @@ Public Class Sound
 End Class
 
 ''' <summary>
-''' Same shape as Sound, but file playback uses SND_SYNC without the loop flag.
+''' Same shape as Sound, but file playback has no loop flag, so it plays once and cuts off a looping Sound.
+''' SND_SYNC holds the asynchronous value, so the menu's music plays on while the menu shows.
 ''' </summary>
 Public Class sound_stop
 
@@ -77,6 +82,7 @@ Public Class sound_stop
 
     Private m_soundBytes() As Byte
     Private m_fileName As String
+    Private m_soundHandle As System.Runtime.InteropServices.GCHandle
 
     Declare Function WCE_PlaySound Lib "CoreDll.dll" Alias "PlaySound" (ByVal szSound As String, ByVal hMod As IntPtr, ByVal flags As Integer) As Integer
 
@@ -98,6 +104,9 @@ Public Class sound_stop
             If (Not m_fileName Is Nothing) Then
                 WCE_PlaySound(m_fileName, IntPtr.Zero, Flags.SND_SYNC Or Flags.SND_FILENAME)
             Else
+                If (Not m_soundBytes Is Nothing) AndAlso Not m_soundHandle.IsAllocated Then
+                    m_soundHandle = System.Runtime.InteropServices.GCHandle.Alloc(m_soundBytes, System.Runtime.InteropServices.GCHandleType.Pinned)
+                End If
                 WCE_PlaySoundBytes(m_soundBytes, IntPtr.Zero, Flags.SND_MEMORY Or Flags.SND_ASYNC)
             End If
         End If
