@@ -100,10 +100,11 @@ Public Class high_scores
     ''' </summary>
     Public Sub getScores()
         Dim sqlcecon As SqlCeConnection
+        Dim sqlcedatareader As SqlCeDataReader = Nothing
         sqlcecon = New SqlCeConnection("Data Source=\My Documents\psquares_dbase.sdf")
+        Try
         sqlcecon.Open()
         Dim sqlcecmd As SqlCeCommand
-        Dim sqlcedatareader As SqlCeDataReader
         Dim strsql As String
         ' DISTINCT covers all five columns, so only rows that match exactly are merged. A player
         ' appears once for each different level and time. The sort runs on minutes, then seconds,
@@ -182,10 +183,14 @@ Public Class high_scores
                 loopcounter = loopcounter + 1
             End If
         End While
-        ' The loop never exits early, so both are closed only after the whole result set has been
-        ' read.
-        sqlcedatareader.Close()
-        sqlcecon.Close()
+        ' On a normal run the loop never exits early, so both are closed after the whole result set
+        ' has been read.
+        Finally
+            If sqlcedatareader IsNot Nothing Then
+                sqlcedatareader.Close()
+            End If
+            sqlcecon.Close()
+        End Try
 
         ' An unfilled slot's name is Nothing, which compares equal to "" in VB. Both colons are
         ' hidden for an empty rank, and a stored empty name hides them the same way.

@@ -90,4 +90,16 @@ Public Class HighScoreTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub A_row_that_cannot_be_shown_leaves_the_database_free_for_the_next_score()
+        UI.Run(Sub()
+                   If IO.File.Exists(Database) Then IO.File.Delete(Database)
+                   Open(New home())
+                   AddScore("first", 1, 0, 0)
+                   AddScore(Nothing, 2, 0, 0)
+                   Assert.ThrowsAny(Of Exception)(Sub() Open(New high_scores()))
+                   AddScore("next", 3, 0, 0)
+               End Sub)
+    End Sub
+
 End Class
