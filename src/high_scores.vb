@@ -103,88 +103,88 @@ Public Class high_scores
         Dim sqlcedatareader As SqlCeDataReader = Nothing
         sqlcecon = New SqlCeConnection("Data Source=\My Documents\psquares_dbase.sdf")
         Try
-        sqlcecon.Open()
-        Dim sqlcecmd As SqlCeCommand
-        Dim strsql As String
-        ' DISTINCT covers all five columns, so only rows that match exactly are merged. A player
-        ' appears once for each different level and time. The sort runs on minutes, then seconds,
-        ' then milliseconds, all ascending, e.g. 1:05:200 comes before 1:05:350, which comes
-        ' before 2:00:000.
-        strsql = "SELECT DISTINCT player_name,level_num,game_time_min,game_time_sec,game_time_millisec FROM hi_scores ORDER BY game_time_min ASC,game_time_sec, game_time_millisec"
-        sqlcecmd = New SqlCeCommand(strsql, sqlcecon)
-        sqlcedatareader = sqlcecmd.ExecuteReader
-        While sqlcedatareader.Read()
-            If parentloopcounter < 11 Then
-                If loopcounter = 1 Then
-                    ' Each column is converted directly to String or Integer, so a NULL in any of
-                    ' these columns throws here instead of leaving the slot empty.
-                    player1 = sqlcedatareader("player_name")
-                    levelscompleted1 = sqlcedatareader("level_num")
-                    game_time_min1 = sqlcedatareader("game_time_min")
-                    game_time_sec1 = sqlcedatareader("game_time_sec")
-                    game_time_millisec1 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 2 Then
-                    player2 = sqlcedatareader("player_name")
-                    levelscompleted2 = sqlcedatareader("level_num")
-                    game_time_min2 = sqlcedatareader("game_time_min")
-                    game_time_sec2 = sqlcedatareader("game_time_sec")
-                    game_time_millisec2 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 3 Then
-                    player3 = sqlcedatareader("player_name")
-                    levelscompleted3 = sqlcedatareader("level_num")
-                    game_time_min3 = sqlcedatareader("game_time_min")
-                    game_time_sec3 = sqlcedatareader("game_time_sec")
-                    game_time_millisec3 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 4 Then
-                    player4 = sqlcedatareader("player_name")
-                    levelscompleted4 = sqlcedatareader("level_num")
-                    game_time_min4 = sqlcedatareader("game_time_min")
-                    game_time_sec4 = sqlcedatareader("game_time_sec")
-                    game_time_millisec4 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 5 Then
-                    player5 = sqlcedatareader("player_name")
-                    levelscompleted5 = sqlcedatareader("level_num")
-                    game_time_min5 = sqlcedatareader("game_time_min")
-                    game_time_sec5 = sqlcedatareader("game_time_sec")
-                    game_time_millisec5 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 6 Then
-                    player6 = sqlcedatareader("player_name")
-                    levelscompleted6 = sqlcedatareader("level_num")
-                    game_time_min6 = sqlcedatareader("game_time_min")
-                    game_time_sec6 = sqlcedatareader("game_time_sec")
-                    game_time_millisec6 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 7 Then
-                    player7 = sqlcedatareader("player_name")
-                    levelscompleted7 = sqlcedatareader("level_num")
-                    game_time_min7 = sqlcedatareader("game_time_min")
-                    game_time_sec7 = sqlcedatareader("game_time_sec")
-                    game_time_millisec7 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 8 Then
-                    player8 = sqlcedatareader("player_name")
-                    levelscompleted8 = sqlcedatareader("level_num")
-                    game_time_min8 = sqlcedatareader("game_time_min")
-                    game_time_sec8 = sqlcedatareader("game_time_sec")
-                    game_time_millisec8 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 9 Then
-                    player9 = sqlcedatareader("player_name")
-                    levelscompleted9 = sqlcedatareader("level_num")
-                    game_time_min9 = sqlcedatareader("game_time_min")
-                    game_time_sec9 = sqlcedatareader("game_time_sec")
-                    game_time_millisec9 = sqlcedatareader("game_time_millisec")
-                ElseIf loopcounter = 10 Then
-                    player10 = sqlcedatareader("player_name")
-                    levelscompleted10 = sqlcedatareader("level_num")
-                    game_time_min10 = sqlcedatareader("game_time_min")
-                    game_time_sec10 = sqlcedatareader("game_time_sec")
-                    game_time_millisec10 = sqlcedatareader("game_time_millisec")
-                    ' Once the tenth slot is filled, no later row overwrites any slot.
-                    parentloopcounter = 11
+            sqlcecon.Open()
+            Dim sqlcecmd As SqlCeCommand
+            Dim strsql As String
+            ' DISTINCT covers all five columns, so only rows that match exactly are merged. A player
+            ' appears once for each different level and time. The sort runs on minutes, then seconds,
+            ' then milliseconds, all ascending, e.g. 1:05:200 comes before 1:05:350, which comes
+            ' before 2:00:000.
+            strsql = "SELECT DISTINCT player_name,level_num,game_time_min,game_time_sec,game_time_millisec FROM hi_scores ORDER BY game_time_min ASC,game_time_sec, game_time_millisec"
+            sqlcecmd = New SqlCeCommand(strsql, sqlcecon)
+            sqlcedatareader = sqlcecmd.ExecuteReader
+            While sqlcedatareader.Read()
+                If parentloopcounter < 11 Then
+                    If loopcounter = 1 Then
+                        ' Each column is converted directly to String or Integer, so a NULL in any of
+                        ' these columns throws here instead of leaving the slot empty.
+                        player1 = sqlcedatareader("player_name")
+                        levelscompleted1 = sqlcedatareader("level_num")
+                        game_time_min1 = sqlcedatareader("game_time_min")
+                        game_time_sec1 = sqlcedatareader("game_time_sec")
+                        game_time_millisec1 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 2 Then
+                        player2 = sqlcedatareader("player_name")
+                        levelscompleted2 = sqlcedatareader("level_num")
+                        game_time_min2 = sqlcedatareader("game_time_min")
+                        game_time_sec2 = sqlcedatareader("game_time_sec")
+                        game_time_millisec2 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 3 Then
+                        player3 = sqlcedatareader("player_name")
+                        levelscompleted3 = sqlcedatareader("level_num")
+                        game_time_min3 = sqlcedatareader("game_time_min")
+                        game_time_sec3 = sqlcedatareader("game_time_sec")
+                        game_time_millisec3 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 4 Then
+                        player4 = sqlcedatareader("player_name")
+                        levelscompleted4 = sqlcedatareader("level_num")
+                        game_time_min4 = sqlcedatareader("game_time_min")
+                        game_time_sec4 = sqlcedatareader("game_time_sec")
+                        game_time_millisec4 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 5 Then
+                        player5 = sqlcedatareader("player_name")
+                        levelscompleted5 = sqlcedatareader("level_num")
+                        game_time_min5 = sqlcedatareader("game_time_min")
+                        game_time_sec5 = sqlcedatareader("game_time_sec")
+                        game_time_millisec5 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 6 Then
+                        player6 = sqlcedatareader("player_name")
+                        levelscompleted6 = sqlcedatareader("level_num")
+                        game_time_min6 = sqlcedatareader("game_time_min")
+                        game_time_sec6 = sqlcedatareader("game_time_sec")
+                        game_time_millisec6 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 7 Then
+                        player7 = sqlcedatareader("player_name")
+                        levelscompleted7 = sqlcedatareader("level_num")
+                        game_time_min7 = sqlcedatareader("game_time_min")
+                        game_time_sec7 = sqlcedatareader("game_time_sec")
+                        game_time_millisec7 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 8 Then
+                        player8 = sqlcedatareader("player_name")
+                        levelscompleted8 = sqlcedatareader("level_num")
+                        game_time_min8 = sqlcedatareader("game_time_min")
+                        game_time_sec8 = sqlcedatareader("game_time_sec")
+                        game_time_millisec8 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 9 Then
+                        player9 = sqlcedatareader("player_name")
+                        levelscompleted9 = sqlcedatareader("level_num")
+                        game_time_min9 = sqlcedatareader("game_time_min")
+                        game_time_sec9 = sqlcedatareader("game_time_sec")
+                        game_time_millisec9 = sqlcedatareader("game_time_millisec")
+                    ElseIf loopcounter = 10 Then
+                        player10 = sqlcedatareader("player_name")
+                        levelscompleted10 = sqlcedatareader("level_num")
+                        game_time_min10 = sqlcedatareader("game_time_min")
+                        game_time_sec10 = sqlcedatareader("game_time_sec")
+                        game_time_millisec10 = sqlcedatareader("game_time_millisec")
+                        ' Once the tenth slot is filled, no later row overwrites any slot.
+                        parentloopcounter = 11
+                    End If
+                    loopcounter = loopcounter + 1
                 End If
-                loopcounter = loopcounter + 1
-            End If
-        End While
-        ' On a normal run the loop never exits early, so both are closed after the whole result set
-        ' has been read.
+            End While
+            ' On a normal run the loop never exits early, so both are closed after the whole result set
+            ' has been read.
         Finally
             If sqlcedatareader IsNot Nothing Then
                 sqlcedatareader.Close()
