@@ -95,7 +95,6 @@ Public Class HighScoreTests
         UI.Run(Sub()
                    If IO.File.Exists(Database) Then IO.File.Delete(Database)
                    Open(New home())
-                   AddScore("first", 1, 0, 0)
                    AddScore(Nothing, 2, 0, 0)
                    Assert.ThrowsAny(Of Exception)(Sub() Open(New high_scores()))
                    AddScore("next", 3, 0, 0)
