@@ -218,7 +218,9 @@ Public Sub New()
         fwcounter4 = 0
         fwcounter5 = 0
 
-        crash_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+        End If
 
         box1.Width = 24
         box1.Height = 24

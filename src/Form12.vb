@@ -203,7 +203,9 @@ Assembly.GetExecutingAssembly.GetModules()(0).FullyQualifiedName)
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        crash_Timer.Enabled = True
+        If (gameover = 0) Then
+            crash_Timer.Enabled = True
+        End If
         box1.Width = 24
         box1.Height = 24
         box2.Width = 24

@@ -244,8 +244,10 @@ Public Sub New()
         fwcounter4 = 0
         fwcounter5 = 0
 
-        ' Keeps hit testing on after a mistake, so the player can start again at box1 at once.
-        crash_Timer.Enabled = True
+        ' Keeps hit testing on after a mistake that leaves a life, so the player can start again at box1 at once.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+        End If
 
         box1.Width = 24
         box1.Height = 24

@@ -274,8 +274,10 @@ Public Class Form22
         fwcounter5 = 0
 
         ' enemy1_Timer has to be switched back on here because capturing box14 stops it.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
         ' Every box goes back to its 24 x 24 designer size, undoing the 1.2 growth that each
         ' capture applied.
         box1.Width = 24

@@ -250,9 +250,11 @@ Public Class Form23
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' Hit testing resumes, and box 14 starts drifting again if its capture had stopped it.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        ' Unless the game is over, hit testing resumes, and box 14 starts drifting again if its capture had stopped it.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
         ' Sizes go back to 24 so the 1.2 growth starts from the designer size. Positions are not
         ' reset, so boxes 14 and 15 stay where they drifted.
         box1.Width = 24

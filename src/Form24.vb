@@ -320,8 +320,10 @@ Public Class Form24
 
 
         ' enemy1_Timer is started again because capturing box14 stops it.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
 
         ' Puts every box back to 24x24. Each capture enlarged its box by 1.2, which also widened
         ' its hit area.

@@ -304,8 +304,10 @@ Public Class Form25
         fwcounter5 = 0
 
         ' Restarts box14's motion, which stops when box14 is captured.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
         ' Undoes the 1.2 growth. Every box returns to the 24 by 24 size set in the designer.
         box1.Width = 24
 

@@ -282,8 +282,10 @@ Public Class Form26
         fwcounter5 = 0
 
         ' Box14 capture disables enemy1_Timer, so it is re-enabled here along with the hit test.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
 
         ' Restores the designer size of 24x24, undoing the 1.2 growth applied on each capture.
         Me.box1.Width = 24

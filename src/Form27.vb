@@ -296,8 +296,10 @@ Public Class Form27
 
         ' Capturing box 16 stops enemy1_Timer, so it is restarted here for the next attempt.
         ' enemy2_Timer is stopped only when box 17 ends the level, so it is not touched.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
 
         ' 24 is the designer size of every box. This undoes the growth from earlier captures.
         box1.Width = 24

@@ -286,8 +286,10 @@ Public Class Form28
         fwcounter5 = 0
 
         ' Both timers are re-enabled so the hit test and box16 keep running after a reset.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
         box1.Width = 24
         box1.Height = 24
         box2.Width = 24

@@ -324,8 +324,10 @@ Public Class Form29
         fwcounter4 = 0
         fwcounter5 = 0
 
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
   
         ' Undoes the growth from capture. Width *= 1.2 stores a rounded Integer, e.g. 24 * 1.2 =
         ' 28.8 becomes 29. 24 is the size set in the designer.

@@ -181,8 +181,11 @@ Public Class Form3
         fwcounter4 = 0
         fwcounter5 = 0
 
-        ' crash_Timer is switched back on so dots can be captured again after a reset.
-        crash_Timer.Enabled = True
+        ' crash_Timer is switched back on so dots can be captured again after a reset, unless the
+        ' last life is gone.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+        End If
 
         ' Undoes the 1.2 growth from any captured box so each box is back at its design size of
         ' 24.
@@ -390,7 +393,7 @@ Public Class Form3
                 'Scroll Curtain and end the level
                 enemy1_Timer.Enabled = False
                 endLevel()
-            ElseIf capturedDots < 2 Then
+            ElseIf capturedDots < 4 Then
                 WrongOrder()
             End If
         End If

@@ -327,8 +327,10 @@ Public Class Form31
         fwcounter5 = 0
         ' enemy1_Timer is restarted because capturing box16 stopped it. enemy2_Timer stops only
         ' when box17 ends the level, so it is not touched here.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
 
         box1.Width = 24
         box1.Height = 24

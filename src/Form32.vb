@@ -349,8 +349,10 @@ Public Class Form32
 
         ' enemy1_Timer is turned back on because capturing box16 stopped it. box16 must move again
         ' after a reset.
-        Me.crash_Timer.Enabled = True
-        Me.enemy1_Timer.Enabled = True
+        If (Me.gameover = 0) Then
+            Me.crash_Timer.Enabled = True
+            Me.enemy1_Timer.Enabled = True
+        End If
 
         Me.box1.Width = 24
         Me.box1.Height = 24

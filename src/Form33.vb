@@ -320,9 +320,11 @@ Public Class Form33
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        crash_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
 
-        enemy1_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
         ' Captured boxes were enlarged to 29. Restoring 24 also restores the original hit areas.
         box1.Width = 24
         box1.Height = 24

@@ -290,11 +290,13 @@ Public Class Form34
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' The hit test keeps running after a mistake so the player can start again at once.
+        ' The hit test keeps running after a mistake that leaves a life so the player can start again at once.
         ' enemy1_Timer is restarted because capturing box18 stops it. Boxes 18 and 19 are not
         ' moved back and keep moving from wherever they are.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+        End If
 
         ' Undo the 1.2 growth from captured boxes so that every hit area is back to 24 by 24.
         box1.Width = 24

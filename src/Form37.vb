@@ -327,10 +327,13 @@ Public Class Form37
         fwcounter4 = 0
         fwcounter5 = 0
 
-        ' crash_Timer keeps hit-testing after a failure. enemy1_Timer is restarted because
-        ' capturing box18 stops it.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        ' crash_Timer keeps hit-testing after a failure that leaves a life. enemy1_Timer and
+        ' enemy2_Timer are restarted because capturing box18 and box19 stops them.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+            enemy2_Timer.Enabled = True
+        End If
 
         box1.Width = 24
         box1.Height = 24

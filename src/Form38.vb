@@ -296,10 +296,13 @@ Public Class Form38
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' crash_Timer resumes hit-testing. enemy1_Timer is started again because taking box18
-        ' stops it.
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
+        ' While lives remain, crash_Timer resumes hit-testing. enemy1_Timer and enemy2_Timer are
+        ' started again because taking box18 and box19 stops them.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+            enemy2_Timer.Enabled = True
+        End If
         ' Undoes the 1.2 growth from captures, so hit areas match the designer size again.
         box1.Width = 24
         box1.Height = 24

@@ -431,8 +431,11 @@ Public Class Form39
         Me.fwcounter5 = 0
         ' These timers may already be running. Setting Enabled again keeps the level going after
         ' the reset.
-        Me.crash_Timer.Enabled = True
-        Me.enemy1_Timer.Enabled = True
+        If Me.gameover = 0 Then
+            Me.crash_Timer.Enabled = True
+            Me.enemy1_Timer.Enabled = True
+            Me.enemy2_Timer.Enabled = True
+        End If
         ' 24 is the designer size. This undoes the 1.2 growth of every captured box.
         Me.box1.Width = 24
         Me.box1.Height = 24

@@ -187,7 +187,8 @@ Public Class Form4
 
     ''' <summary>
     ''' Resets one attempt: the arrow, fireworks sizes and counters, captured state, box sizes, and
-    ''' the trail drawn on screen. crash_Timer is re-enabled for the next attempt.
+    ''' the trail drawn on screen. crash_Timer is re-enabled for the next attempt
+    ''' unless the game is over.
     ''' </summary>
     Sub WrongOrder()
         If (loosingLife = 1) Then
@@ -236,7 +237,9 @@ Public Class Form4
         fwcounter4 = 0
         fwcounter5 = 0
 
-        crash_Timer.Enabled = True
+        If (gameover = 0) Then
+            crash_Timer.Enabled = True
+        End If
         box1.Width = 24
         box1.Height = 24
 
@@ -490,7 +493,7 @@ Public Class Form4
                 enemy1_Timer.Enabled = False
                 endLevel()
             Else
-                If (capturedDots < 2) Then
+                If (capturedDots < 4) Then
                     WrongOrder()
                 End If
             End If

@@ -260,8 +260,11 @@ Public Class Form40
         Me.fwcounter3 = 0
         Me.fwcounter4 = 0
         Me.fwcounter5 = 0
-        Me.crash_Timer.Enabled = True
-        Me.enemy1_Timer.Enabled = True
+        If Me.gameover = 0 Then
+            Me.crash_Timer.Enabled = True
+            Me.enemy1_Timer.Enabled = True
+            Me.enemy2_Timer.Enabled = True
+        End If
         Me.box1.Width = 24
         Me.box1.Height = 24
 

@@ -296,11 +296,15 @@ Public Class Form41
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' Only crash_Timer and the first two enemy timers are switched back on here.
-        crash_Timer.Enabled = True
+        ' Only crash_Timer and the first three enemy timers are switched back on here; taking box21
+        ' ends the level.
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
 
-        enemy1_Timer.Enabled = True
-        enemy2_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+            enemy2_Timer.Enabled = True
+            enemy3_Timer.Enabled = True
+        End If
         ' Captured boxes shrink back to the designer size of 24 by 24, so their hit areas match an
         ' uncaptured box again.
         box1.Width = 24

@@ -345,10 +345,12 @@ Public Class Form42
         fwcounter5 = 0
 
         ' restore smaller dots; to their original witdth/height
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
-        enemy2_Timer.Enabled = True
-        enemy3_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+            enemy2_Timer.Enabled = True
+            enemy3_Timer.Enabled = True
+        End If
         box1.Width = 24 : box1.Height = 24
         box2.Width = 24 : box2.Height = 24
         box3.Width = 24 : box3.Height = 24

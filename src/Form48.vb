@@ -253,9 +253,12 @@ Public Class Form48
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        crash_Timer.Enabled = True
-        enemy1_Timer.Enabled = True
-        enemy2_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+            enemy1_Timer.Enabled = True
+            enemy2_Timer.Enabled = True
+            enemy3_Timer.Enabled = True
+        End If
         box1.Width = 24
         box1.Height = 24
         box2.Width = 24

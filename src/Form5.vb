@@ -205,7 +205,9 @@ Public Class Form5
         fwcounter4 = 0
         fwcounter5 = 0
 
-        crash_Timer.Enabled = True
+        If (gameover = 0) Then
+            crash_Timer.Enabled = True
+        End If
         box1.Width = 24
         box1.Height = 24
 
@@ -449,7 +451,7 @@ Public Class Form5
                 enemy1_Timer.Enabled = False
                 endLevel()
             Else
-                If (capturedDots < 2) Then
+                If (capturedDots < 4) Then
                     WrongOrder()
                 End If
             End If

@@ -298,7 +298,9 @@ GraphicsUnit.Pixel) ' draw and load background image
 
         ' ENABLE THE CRASH DETECTION TIMER
 
-        crash_Timer.Enabled = True ' enable timer crash_timer; assigned to collision detection of the 7 dot objects
+        If gameover = 0 Then
+            crash_Timer.Enabled = True ' enable timer crash_timer; assigned to collision detection of the 7 dot objects
+        End If
         ' This undoes the 20% growth from captures; 24 is the size set in the designer.
         box1.Width = 24 ' reset object width to default
         box1.Height = 24 ' reset object height to default

@@ -279,7 +279,9 @@ Public Class Form7
         fwcounter4 = 0
         fwcounter5 = 0
 
-        crash_Timer.Enabled = True
+        If gameover = 0 Then
+            crash_Timer.Enabled = True
+        End If
 
         box1.Width = 24
         box1.Height = 24

@@ -34,6 +34,14 @@ Public Class PlayTests
                    Assert.Equal(0, CTD_Options.lives)
                    Assert.False(level.crayon1.Visible)
                    Assert.True(level.try_again.Visible)
+                   For n As Integer = 1 To 50
+                       CTD_Options.lives = 1
+                       Dim other As Form = UI.Level(n)
+                       Touch(other, "box1")
+                       Lift(other)
+                       Assert.True(other.Controls("try_again").Visible)
+                       Assert.True(Running(other).Count = 0, "Level " & n & " plays on after the last life: " & String.Join(", ", Running(other)))
+                   Next
 
                    PlayThrough(level)
                    Assert.Null(Tracked("frmForm3"))

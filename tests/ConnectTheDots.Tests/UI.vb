@@ -64,6 +64,7 @@ Module UI
             Next
             f.Dispose()
         Next
+        Application.DoEvents()
     End Sub
 
     Public ReadOnly Property Tracker As Type
@@ -95,6 +96,20 @@ Module UI
     Public Sub MoveTo(ByVal form As Form, ByVal x As Integer, ByVal y As Integer)
         GetType(Control).GetMethod("OnMouseMove", Any).Invoke(form, New Object() {New MouseEventArgs(MouseButtons.Left, 0, x, y, 0)})
     End Sub
+
+    ''' <summary>Lifts the stylus from the screen.</summary>
+    Public Sub Lift(ByVal form As Form)
+        GetType(Control).GetMethod("OnMouseUp", Any).Invoke(form, New Object() {New MouseEventArgs(MouseButtons.Left, 0, 0, 0, 0)})
+    End Sub
+
+    ''' <summary>The names of the level's hit test and box movers that are running.</summary>
+    Public Function Running(ByVal level As Form) As List(Of String)
+        Return (From p In level.GetType().GetProperties(Any) Where p.PropertyType Is GetType(Timer) AndAlso (p.Name = "crash_Timer" OrElse p.Name.StartsWith("enemy")) AndAlso CType(p.GetValue(level, Nothing), Timer).Enabled Select p.Name Order By Name).ToList()
+    End Function
+
+    Public Function Level(ByVal n As Integer) As Form
+        Return Open(CType(Activator.CreateInstance(GetType(home).Assembly.GetType("ConnectTheDots.Form" & n)), Form))
+    End Function
 
     ''' <summary>Holds the stylus on a box until the hit test next runs.</summary>
     Public Sub Touch(ByVal form As Form, ByVal box As String)
