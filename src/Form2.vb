@@ -244,7 +244,8 @@ Public Sub New()
         fwcounter4 = 0
         fwcounter5 = 0
 
-        ' Keeps hit testing on after a mistake that leaves a life, so the player can start again at box1 at once.
+        ' Keeps hit testing on after a mistake that leaves a life, so the player can start again at
+        ' box1 at once.
         If gameover = 0 Then
             crash_Timer.Enabled = True
         End If

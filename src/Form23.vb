@@ -250,7 +250,8 @@ Public Class Form23
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' Unless the game is over, hit testing resumes, and box 14 starts drifting again if its capture had stopped it.
+        ' Unless the game is over, hit testing resumes, and box 14 starts drifting again if its
+        ' capture had stopped it.
         If gameover = 0 Then
             crash_Timer.Enabled = True
             enemy1_Timer.Enabled = True

@@ -290,7 +290,8 @@ Public Class Form34
         fwcounter3 = 0
         fwcounter4 = 0
         fwcounter5 = 0
-        ' The hit test keeps running after a mistake that leaves a life so the player can start again at once.
+        ' The hit test keeps running after a mistake that leaves a life so the player can start
+        ' again at once.
         ' enemy1_Timer is restarted because capturing box18 stops it. Boxes 18 and 19 are not
         ' moved back and keep moving from wherever they are.
         If gameover = 0 Then
